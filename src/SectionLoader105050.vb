@@ -1,0 +1,9 @@
+Public Class SectionLoader105050
+    Inherits SbNdsdsCommon
+
+    Public Shared Sub setData(ByVal conn As ADODB.Connection, ByVal shtName As String, ByVal tableName As String)
+        ' Connection is Shared across loaders and is reassigned on each call.
+        Connection = conn
+        commonGet(shtName, tableName, 7, 2)
+    End Sub
+End Class

@@ -1,0 +1,8 @@
+Public Class SectionLoader105080
+    Inherits SbNdsdsCommon
+    Public Shared Sub setData(ByVal conn As ADODB.Connection, ByVal shtName As String, ByVal tableName As String)
+        ' Connection is Shared across loaders and is reassigned on each call.
+        Connection = conn
+        commonGet(shtName, tableName, 11, 2)
+    End Sub
+End Class

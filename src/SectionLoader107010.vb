@@ -1,0 +1,8 @@
+Public Class SectionLoader107010
+    Inherits SbNdsdsCommon
+    Public Shared Sub setData(ByVal conn As ADODB.Connection, ByVal shtName As String, ByVal tableName As String)
+        ' Connection is a Shared member, so every loader call overwrites it.
+        Connection = conn
+        commonGet(shtName, tableName, 2, 2)
+    End Sub
+End Class

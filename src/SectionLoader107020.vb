@@ -1,0 +1,9 @@
+Public Class SectionLoader107020
+    Inherits SbNdsdsCommon
+
+    Public Shared Sub setData(ByVal conn As ADODB.Connection, ByVal shtName As String, ByVal tableName As String)
+        Connection = conn
+        ' Connection is a Shared member, so every loader call overwrites it.
+        commonGet(shtName, tableName, 8, 2)
+    End Sub
+End Class

@@ -1,0 +1,21 @@
+Public Class importTDZZS2
+    Inherits importFile
+    Public Sub New()
+        MyBase.new()
+    End Sub
+    Public Overrides Sub check()
+        ' With an empty filepath nothing is opened or read.
+        If (Me.filepath = "") Then
+            Return
+        End If
+        TaxReliefSheet.openConn(Me.filepath)
+        Try
+            TaxReliefSheet.getAll()
+        Catch objException As Exception
+            Throw objException
+        Finally
+            ' Runs on success and failure, so the form is always released.
+            TaxReliefSheet.closeConn()
+        End Try
+    End Sub
+End Class
