@@ -16,7 +16,7 @@ Public Class DeductionSchedule108000
             Dim arrary As New ArrayList
             arrary.Add(tableName)
 
-            Dim rs As ADODB.Recordset = getSheetData(Connection, sheetName)
+            Dim rs As ADODB.Recordset = QY_common.getSheetData(Connection, sheetName)
             Dim ccolc As New Collection()
             Dim colc As String
             Dim ccol As ArrayList

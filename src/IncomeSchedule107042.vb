@@ -18,7 +18,7 @@ Public Class IncomeSchedule107042
             Dim arrary As New ArrayList
             arrary.Add(tableName)
 
-            Dim rs As ADODB.Recordset = getSheetData(Connection, sheetName)
+            Dim rs As ADODB.Recordset = QY_common.getSheetData(Connection, sheetName)
             Dim ccolc As New Collection()
             ' Rows 1 to 4 sit at fixed records: indexes 2, 3, 4 and 6.
             rs.MoveNext()
