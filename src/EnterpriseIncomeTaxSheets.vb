@@ -75,7 +75,7 @@ Public Class EnterpriseIncomeTaxSheets
 
 
         If (Not (0 = Val(cReturn(6)(1)))) And (Not (0 = Val(cReturn(9)(1)))) Then
-            errmsg.add(shtName & ":按收入总额核定和按成本核定只能填写一个.")
+            QY_data.errmsg.add(shtName & ":按收入总额核定和按成本核定只能填写一个.")
         End If
 
         If 0 = Val(cReturn("6")(1)) Then
@@ -85,7 +85,7 @@ Public Class EnterpriseIncomeTaxSheets
         End If
 
         aList.Add(cReturn)
-        cwbb.add(aList)
+        QY_data.cwbb.add(aList)
     End Sub
 
 
@@ -101,7 +101,7 @@ Public Class EnterpriseIncomeTaxSheets
             converValue = str.ToString.Replace(",", "")
         End If
         If Not IsNumeric(converValue) Then
-            errmsg.add(shtName & ": 中存在非数字字符.")
+            QY_data.errmsg.add(shtName & ": 中存在非数字字符.")
             converValue = "0"
         End If
         Return converValue
@@ -121,7 +121,7 @@ Public Class EnterpriseIncomeTaxSheets
     Public Shared Sub equalRlt(ByVal a As Double, ByVal b As Double, ByVal n As Integer)
         ' Differences of up to 0.01 pass, so rounding to cents is not flagged.
         If Math.Abs(a - b) > 0.01 Then
-            errmsg.add("企业所得税" & shtName & ": " & n & "行值计算错误")
+            QY_data.errmsg.add("企业所得税" & shtName & ": " & n & "行值计算错误")
         End If
     End Sub
 

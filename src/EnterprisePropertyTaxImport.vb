@@ -56,7 +56,7 @@ Public Class EnterprisePropertyTaxImport
         ' entries already added.
         If fcastr Is Nothing Then Exit Sub
         sbjb.Add(fcastr)
-        cwbb.add(sbjb)
+        QY_data.cwbb.add(sbjb)
 
         Dim fcs_cjjz As ArrayList '从价计征
         fcs_cjjz = New ArrayList
@@ -64,7 +64,7 @@ Public Class EnterprisePropertyTaxImport
         Dim fcs_cjjzstr As Collection = getFcs_Cjjz()
         If fcs_cjjzstr Is Nothing Then Exit Sub
         fcs_cjjz.Add(fcs_cjjzstr)
-        cwbb.add(fcs_cjjz)
+        QY_data.cwbb.add(fcs_cjjz)
 
         Dim fcs_czjz As ArrayList '从租计征
         fcs_czjz = New ArrayList
@@ -72,38 +72,38 @@ Public Class EnterprisePropertyTaxImport
         Dim fcs_czjzstr As Collection = getFcs_Czjz()
         If fcs_czjzstr Is Nothing Then Exit Sub
         fcs_czjz.Add(fcs_czjzstr)
-        cwbb.add(fcs_czjz)
+        QY_data.cwbb.add(fcs_czjz)
 
         Dim fcs_jmsmx As ArrayList
         fcs_jmsmx = New ArrayList
         fcs_jmsmx.Add("SB_CXSBB_2015_FB13")
         fcs_jmsmx.Add(getFcs_Jmsmx(fcs_cjjzstr, fcs_czjzstr))
-        cwbb.add(fcs_jmsmx)
+        QY_data.cwbb.add(fcs_jmsmx)
 
         ' Totals from the return sheet are compared with those summed from the detail sheets,
         ' allowing 0.01 for rounding.
         If Math.Abs(dCjjzFcyz_zb - dCjjzFcyz) > 0.01 Then
-            errmsg.add("【房产税纳税申报表】中【从价计征房产税】的【房产原值】与【从价计征房产税申报表】的【房产原值】不等")
+            QY_data.errmsg.add("【房产税纳税申报表】中【从价计征房产税】的【房产原值】与【从价计征房产税申报表】的【房产原值】不等")
         End If
         If Math.Abs(dCjjzCzfcyz_zb - dCjjzCzfcyz) > 0.01 Then
-            errmsg.add("【房产税纳税申报表】中【从价计征房产税】的【出租房产原值】与【从价计征房产税申报表】的【出租房产原值】不等")
+            QY_data.errmsg.add("【房产税纳税申报表】中【从价计征房产税】的【出租房产原值】与【从价计征房产税申报表】的【出租房产原值】不等")
         End If
         If Math.Abs(dCjjzJmse_zb - dCjjzJmse) > 0.01 Then
-            errmsg.add("【房产税纳税申报表】中【从价计征房产税】的【本期减免税额】与【从价计征房产税申报表】的【月减免税金额】不等")
+            QY_data.errmsg.add("【房产税纳税申报表】中【从价计征房产税】的【本期减免税额】与【从价计征房产税申报表】的【月减免税金额】不等")
         End If
         If Math.Abs(dCzjzYszj_zb - dCzjzYszj) > 0.01 Then
-            errmsg.add("【房产税纳税申报表】中【从租计征房产税】的【本期申报租金收入】与【从租计征房产税申报表】的【申报租金收入】不等")
+            QY_data.errmsg.add("【房产税纳税申报表】中【从租计征房产税】的【本期申报租金收入】与【从租计征房产税申报表】的【申报租金收入】不等")
         End If
         If Math.Abs(dCzjzJmse_zb - dCzjzJmse) > 0.01 Then
-            errmsg.add("【房产税纳税申报表】中【从租计征房产税】的【本期减免税额】与【从租计征房产税申报表】的【减免税额】不等")
+            QY_data.errmsg.add("【房产税纳税申报表】中【从租计征房产税】的【本期减免税额】与【从租计征房产税申报表】的【减免税额】不等")
         End If
 
         ' Counts compare rows kept, so skipped blank rows count on neither side.
         If cCjjz.Count <> fcs_cjjzstr.Count Then
-            errmsg.add("【房产税纳税申报表】中【从价计征房产税】的申报条数与【从价计征房产税申报表】的申报条数不等")
+            QY_data.errmsg.add("【房产税纳税申报表】中【从价计征房产税】的申报条数与【从价计征房产税申报表】的申报条数不等")
         End If
         If cCzjz.Count <> fcs_czjzstr.Count Then
-            errmsg.add("【房产税纳税申报表】中【从租计征房产税】的申报条数与【从组计征房产税申报表】的申报条数不等")
+            QY_data.errmsg.add("【房产税纳税申报表】中【从租计征房产税】的申报条数与【从组计征房产税申报表】的申报条数不等")
         End If
     End Sub
     Private Shared Function getFcsNsMx()
@@ -167,11 +167,11 @@ Public Class EnterprisePropertyTaxImport
                     Dim i As Integer = 1
                     Do While i <= 9
                         If i = 1 Then
-                            If Not (cons._htZspmFcs.Contains(oRst.Fields(i).Value.ToString)) Then
-                                errmsg.add(shtName & row & "行的应征凭证为空或不存在.")
+                            If Not (cons.PropertyTaxItems.Contains(oRst.Fields(i).Value.ToString)) Then
+                                QY_data.errmsg.add(shtName & row & "行的应征凭证为空或不存在.")
                                 lst.Add("")
                             Else
-                                lst.Add(cons._htZspmFcs(oRst.Fields(i).Value.ToString))
+                                lst.Add(cons.PropertyTaxItems(oRst.Fields(i).Value.ToString))
                             End If
                         Else
                             lst.Add(changeStr(oRst.Fields(i).Value))
@@ -202,19 +202,19 @@ Public Class EnterprisePropertyTaxImport
                     Dim x As Integer = 1
                     Do While x <= 9
                         If x = 1 Then
-                            If Not cons._htZspmFcs.Contains(oRst.Fields(x).Value.ToString) Then
-                                errmsg.add(shtName & row & "行的应征凭证为空或不存在.")
+                            If Not cons.PropertyTaxItems.Contains(oRst.Fields(x).Value.ToString) Then
+                                QY_data.errmsg.add(shtName & row & "行的应征凭证为空或不存在.")
                                 lst.Add("")
                             Else
-                                lst.Add(cons._htZspmFcs(oRst.Fields(x).Value.ToString))
+                                lst.Add(cons.PropertyTaxItems(oRst.Fields(x).Value.ToString))
                             End If
 
                         ElseIf x = 5 Then
                             ' The rate key is "07" plus the looked-up code, not the cell text; a
                             ' code with no entry, including the "" left by a failed lookup, falls
                             ' back to 0.12.
-                            If cons._htZspm_sl.Contains("07" & lst(1)) Then
-                                lst.Add(cons._htZspm_sl("07" & lst(1)))
+                            If cons.TaxItemRates.Contains("07" & lst(1)) Then
+                                lst.Add(cons.TaxItemRates("07" & lst(1)))
                             Else
                                 lst.Add("0.12")
                             End If
@@ -309,39 +309,39 @@ Public Class EnterprisePropertyTaxImport
                 Dim i As Integer = 0
                 Do While i <= 21
                     If 0 = i Then
-                        If Not (cons._htZspmFcs.Contains(oRst.Fields(i).Value.ToString)) Then
-                            errmsg.add(shtName & row & "行的应税凭证为空或不存在.")
+                        If Not (cons.PropertyTaxItems.Contains(oRst.Fields(i).Value.ToString)) Then
+                            QY_data.errmsg.add(shtName & row & "行的应税凭证为空或不存在.")
                             lst.Add("")
                         Else
-                            lst.Add(cons._htZspmFcs(oRst.Fields(i).Value.ToString))
+                            lst.Add(cons.PropertyTaxItems(oRst.Fields(i).Value.ToString))
                         End If
                     ElseIf 5 = i Then
-                        If Not cons._htNsrLx.Contains(oRst.Fields(i).Value.ToString) Then
-                            errmsg.add(shtName & row & "行的纳税人类型为空或不存在.")
+                        If Not cons.TaxpayerTypes.Contains(oRst.Fields(i).Value.ToString) Then
+                            QY_data.errmsg.add(shtName & row & "行的纳税人类型为空或不存在.")
                             lst.Add("")
                         Else
-                            lst.Add(cons._htNsrLx(oRst.Fields(i).Value.ToString))
+                            lst.Add(cons.TaxpayerTypes(oRst.Fields(i).Value.ToString))
                         End If
                     ElseIf 9 = i Then
-                        If Not cons._htFcyt.Contains(oRst.Fields(i).Value.ToString) Then
-                            errmsg.add(shtName & row & "行的房产用途为空或不存在.")
+                        If Not cons.PropertyUsages.Contains(oRst.Fields(i).Value.ToString) Then
+                            QY_data.errmsg.add(shtName & row & "行的房产用途为空或不存在.")
                             lst.Add("")
                         Else
-                            lst.Add(cons._htFcyt(oRst.Fields(i).Value.ToString))
+                            lst.Add(cons.PropertyUsages(oRst.Fields(i).Value.ToString))
                         End If
                     ElseIf 11 = i And Not IsDBNull(oRst.Fields(i).Value) Then
-                        If Not cons._htFcbglx.Contains(oRst.Fields(i).Value.ToString) Then
-                            errmsg.add(shtName & row & "行的变更类型为空或不存在.")
+                        If Not cons.PropertyManagementTypes.Contains(oRst.Fields(i).Value.ToString) Then
+                            QY_data.errmsg.add(shtName & row & "行的变更类型为空或不存在.")
                             lst.Add("")
                         Else
-                            lst.Add(cons._htFcbglx(oRst.Fields(i).Value.ToString))
+                            lst.Add(cons.PropertyManagementTypes(oRst.Fields(i).Value.ToString))
                         End If
                     ElseIf 18 = i And Not IsDBNull(oRst.Fields(i).Value) Then
-                        If Not cons._htJMYY.Contains(oRst.Fields(i).Value.ToString) Then
-                            errmsg.add(shtName & row & "行的减免性质为空或不存在.")
+                        If Not cons.ExemptionReasons.Contains(oRst.Fields(i).Value.ToString) Then
+                            QY_data.errmsg.add(shtName & row & "行的减免性质为空或不存在.")
                             lst.Add("")
                         Else
-                            lst.Add(cons._htJMYY(oRst.Fields(i).Value.ToString))
+                            lst.Add(cons.ExemptionReasons(oRst.Fields(i).Value.ToString))
                         End If
                     ElseIf 1 <= i And 8 >= i Or 11 = i Or 18 = i Or 19 = i Then
                         lst.Add(oRst.Fields(i).Value.ToString)
@@ -360,9 +360,9 @@ Public Class EnterprisePropertyTaxImport
                     ' uses i + 1, the 1-based sheet column.
                     If 1 = i Or 2 = i Or 4 = i Or 10 = i Then    '顺序不能乱
                         If IsDBNull(lst(i + 1)) Then
-                            errmsg.add(shtName & "：" & row & "行" & i + 1 & "列不可以为空，请输入！")
+                            QY_data.errmsg.add(shtName & "：" & row & "行" & i + 1 & "列不可以为空，请输入！")
                         ElseIf "" = lst(i + 1) Then
-                            errmsg.add(shtName & "：" & row & "行" & i + 1 & "列不可以为空，请输入！")
+                            QY_data.errmsg.add(shtName & "：" & row & "行" & i + 1 & "列不可以为空，请输入！")
                         End If
                     End If
                     i = i + 1
@@ -405,27 +405,27 @@ Public Class EnterprisePropertyTaxImport
 
                 Do While i <= 16
                     If 0 = i Then
-                        If Not (cons._htZspmFcs.Contains(oRst.Fields(i).Value.ToString)) Then
-                            errmsg.add(shtName & row & "行的应税凭证为空或不存在.")
+                        If Not (cons.PropertyTaxItems.Contains(oRst.Fields(i).Value.ToString)) Then
+                            QY_data.errmsg.add(shtName & row & "行的应税凭证为空或不存在.")
                             lst.Add("")
                         Else
-                            lst.Add(cons._htZspmFcs(oRst.Fields(i).Value.ToString))
+                            lst.Add(cons.PropertyTaxItems(oRst.Fields(i).Value.ToString))
                         End If
                     ElseIf 2 = i Then
                         ' A missing use code adds "", which the required-column check below
                         ' reports a second time.
-                        If Not cons._htFcyt.Contains(oRst.Fields(i).Value.ToString) Then
-                            errmsg.add(shtName & row & "行的房产用途为空或不存在.")
+                        If Not cons.PropertyUsages.Contains(oRst.Fields(i).Value.ToString) Then
+                            QY_data.errmsg.add(shtName & row & "行的房产用途为空或不存在.")
                             lst.Add("")
                         Else
-                            lst.Add(cons._htFcyt(oRst.Fields(i).Value.ToString))
+                            lst.Add(cons.PropertyUsages(oRst.Fields(i).Value.ToString))
                         End If
                     ElseIf 13 = i And Not IsDBNull(oRst.Fields(i).Value) Then
-                        If Not cons._htJMYY.Contains(oRst.Fields(i).Value.ToString) Then
-                            errmsg.add(shtName & row & "行的减免性质为空或不存在.")
+                        If Not cons.ExemptionReasons.Contains(oRst.Fields(i).Value.ToString) Then
+                            QY_data.errmsg.add(shtName & row & "行的减免性质为空或不存在.")
                             lst.Add("")
                         Else
-                            lst.Add(cons._htJMYY(oRst.Fields(i).Value.ToString))
+                            lst.Add(cons.ExemptionReasons(oRst.Fields(i).Value.ToString))
                         End If
                     ElseIf 6 = i Or 7 = i Or 10 = i Or 15 = i Or 16 = i Then
                         lst.Add(changeStr(oRst.Fields(i).Value))
@@ -440,9 +440,9 @@ Public Class EnterprisePropertyTaxImport
                     ' Required columns are 2 to 5 and 12, numbered by i + 1 as in getFcs_Cjjz.
                     If 1 = i Or 2 = i Or 3 = i Or 4 = i Or 11 = i Then
                         If IsDBNull(lst(i + 1)) Then
-                            errmsg.add(shtName & "：" & row & "行" & i + 1 & "列不可以为空，请输入！")
+                            QY_data.errmsg.add(shtName & "：" & row & "行" & i + 1 & "列不可以为空，请输入！")
                         ElseIf "" = lst(i + 1) Then
-                            errmsg.add(shtName & "：" & row & "行" & i + 1 & "列不可以为空，请输入！")
+                            QY_data.errmsg.add(shtName & "：" & row & "行" & i + 1 & "列不可以为空，请输入！")
                         End If
                     End If
                     i = i + 1
@@ -510,8 +510,8 @@ Public Class EnterprisePropertyTaxImport
                 lst.Add(czLst(i)(16))
                 ' The rent rate uses the same "07" lookup and 0.12 fallback as getFcsNsMx, so both
                 ' tables show the same rate.
-                If cons._htZspm_sl.Contains("07" & czLst(i)(1)) Then
-                    lst.Add(cons._htZspm_sl("07" & czLst(i)(1)))
+                If cons.TaxItemRates.Contains("07" & czLst(i)(1)) Then
+                    lst.Add(cons.TaxItemRates("07" & czLst(i)(1)))
                 Else
                     lst.Add("0.12")
                 End If
@@ -545,7 +545,7 @@ Public Class EnterprisePropertyTaxImport
         ' A value still not numeric is logged against the current sheet and replaced by "0", so
         ' the sums carry on.
         If Not IsNumeric(returnStr) Then
-            errmsg.add(shtName & ": 中存在非数字字符.")
+            QY_data.errmsg.add(shtName & ": 中存在非数字字符.")
             returnStr = "0"
         End If
 
@@ -564,7 +564,7 @@ Public Class EnterprisePropertyTaxImport
 
         If QY_common.calc(lst, equa) Then
 
-            errmsg.add(shtName & ": " & n & "行" & colm & "列计算错误.")
+            QY_data.errmsg.add(shtName & ": " & n & "行" & colm & "列计算错误.")
 
         End If
     End Sub
@@ -576,7 +576,7 @@ Public Class EnterprisePropertyTaxImport
 
         If Math.Abs(a - b) > 0.01 Then
 
-            errmsg.add(shtName & ": " & line & "行" & colm & "列计算错误")
+            QY_data.errmsg.add(shtName & ": " & line & "行" & colm & "列计算错误")
         End If
 
     End Sub

@@ -573,17 +573,17 @@ Public Class ForeignTaxpayerIncome
             Return True
         End If
         If "".Equals(_XM) Or _XM Is Nothing Then
-            errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的姓名不可以为空】")
+            CommonData.errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的姓名不可以为空】")
             hasErr = True
             canAdd = False
         End If
         If "".Equals(_ZJLX) Or _ZJLX Is Nothing Then
-            errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的身份证类型不可以为空】")
+            CommonData.errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的身份证类型不可以为空】")
             hasErr = True
             canAdd = False
         End If
         If "".Equals(_ZJHM) Or _ZJHM Is Nothing Then
-            errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的身份证件号码不可以为空】")
+            CommonData.errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的身份证件号码不可以为空】")
             hasErr = True
             canAdd = False
         End If
@@ -591,7 +591,7 @@ Public Class ForeignTaxpayerIncome
         ' occurrence is registered.
         Dim t = _ZJLX & _ZJHM & _SDMX
         If pWjzzhm.Contains(t) Then
-            errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行所得项目明细存在重复】")
+            CommonData.errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行所得项目明细存在重复】")
             hasErr = True
             canAdd = False
         Else
@@ -610,11 +610,11 @@ Public Class ForeignTaxpayerIncome
         ' check stops at once with False.
         If Not _statffWs.Contains(staffKey) Then
             If _staffs.Contains(staffKey) Then
-                errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，只能填写外籍人员相关信息】")
+                CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，只能填写外籍人员相关信息】")
                 hasErr = True
                 Return False
             Else
-                errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM & "，姓名为" & _XM & "的人员在员工信息表中不存在】")
+                CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM & "，姓名为" & _XM & "的人员在员工信息表中不存在】")
                 hasErr = True
                 canAdd = False
             End If

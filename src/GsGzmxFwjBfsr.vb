@@ -182,19 +182,19 @@ Public Class GsGzmxFwjBfsr
         End If
 
         If "".Equals(_XM) Or _XM Is Nothing Then
-            errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的姓名不可以为空】")
+            CommonData.errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的姓名不可以为空】")
             hasErr = True
             b = False
         End If
 
         If "".Equals(_ZJLX) Or _ZJLX Is Nothing Then
-            errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的身份证类型不可以为空】")
+            CommonData.errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的身份证类型不可以为空】")
             hasErr = True
             b = False
         End If
 
         If "".Equals(_ZJHM) Or _ZJHM Is Nothing Then
-            errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的身份证件号码不可以为空】")
+            CommonData.errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的身份证件号码不可以为空】")
             hasErr = True
             b = False
         End If
@@ -205,7 +205,7 @@ Public Class GsGzmxFwjBfsr
         ' pSfzhm holds type+number keys of rows already checked; only the first occurrence is
         ' added.
         If pSfzhm.Contains(zjhm) Then
-            errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行证照号码存在重复】")
+            CommonData.errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行证照号码存在重复】")
             hasErr = True
             b = False
         Else
@@ -227,11 +227,11 @@ Public Class GsGzmxFwjBfsr
         If Not _staffs.Contains(xmLst) Then
             ' A person found only in _statffWs is rejected at once with a different message.
             If _statffWs.Contains(xmLst) Then
-                errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，只能填写非外籍人员相关信息】")
+                CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，只能填写非外籍人员相关信息】")
                 hasErr = True
                 Return False
             Else
-                errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM & "，姓名为" & _XM & "的人员在员工信息表中不存在】")
+                CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM & "，姓名为" & _XM & "的人员在员工信息表中不存在】")
                 hasErr = True
                 b = False
                 Return b
@@ -245,7 +245,7 @@ Public Class GsGzmxFwjBfsr
         ' An existing "0108" entry means a back-pay row for this person was already saved, so
         ' saveInfo must run for earlier rows before later rows are checked.
         If fwjSt.Contains("0108") Then
-            errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM & "，姓名为" & _XM & "的人员存在重复!")
+            CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM & "，姓名为" & _XM & "的人员存在重复!")
             hasErr = True
             b = False
         End If

@@ -2,7 +2,7 @@ Imports System.IO
 
 Public Class GsLsxxForm
     Private Sub btn_brw1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_brw1.Click
-        Dim strFileName As Object = Application.StartupPath() & "\data\" & nsrsbh & "_" & __sssq.Value.ToString("yyyyMM") & "\gs_" & nsrsbh & "_" & __sssq.Value.ToString("yyyyMM") & ".data"
+        Dim strFileName As Object = Application.StartupPath() & "\data\" & QY_data.nsrsbh & "_" & __sssq.Value.ToString("yyyyMM") & "\gs_" & QY_data.nsrsbh & "_" & __sssq.Value.ToString("yyyyMM") & ".data"
         If File.Exists(strFileName) Then
             CommonData.readGsTmpFile(strFileName)
         End If
@@ -13,7 +13,7 @@ Public Class GsLsxxForm
 
     Private Sub btn_brw2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_brw2.Click
         ' This path does not depend on the chosen month.
-        Dim strFileName As Object = Application.StartupPath() & "\data\" & "gsmx_" & nsrsbh & ".data"
+        Dim strFileName As Object = Application.StartupPath() & "\data\" & "gsmx_" & QY_data.nsrsbh & ".data"
         If File.Exists(strFileName) Then
             CommonData.readGsTmpFile(strFileName)
         End If
@@ -26,7 +26,7 @@ Public Class GsLsxxForm
         ' In January, Month - 1 is 0, and DateSerial rolls it back to December of the previous
         ' year.
         __sssq.Value = DateSerial(Now.Year, Now.Month - 1, 1)
-        If "".Equals(nsrsbh) Then
+        If "".Equals(QY_data.nsrsbh) Then
             AddHandler Me.__sssq.ValueChanged, AddressOf __sssq_ValueChanged
             Exit Sub
         End If
@@ -45,7 +45,7 @@ Public Class GsLsxxForm
     Private Sub ShowBotton()
         ' This must build the same path as btn_brw1_Click. For September 2012, both the folder
         ' name and the file name carry 201209.
-        Dim strFileName As Object = Application.StartupPath() & "\data\" & nsrsbh & "_" & __sssq.Value.ToString("yyyyMM") & "\gs_" & nsrsbh & "_" & __sssq.Value.ToString("yyyyMM") & ".data"
+        Dim strFileName As Object = Application.StartupPath() & "\data\" & QY_data.nsrsbh & "_" & __sssq.Value.ToString("yyyyMM") & "\gs_" & QY_data.nsrsbh & "_" & __sssq.Value.ToString("yyyyMM") & ".data"
         If File.Exists(strFileName) Then
             btn_brw1.Visible = True
             btn_brw2.Visible = True

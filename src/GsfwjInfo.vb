@@ -279,7 +279,7 @@ Public Class GsfwjInfo
 
         ' This is checked before the blank-column test, so an empty type produces two messages.
         If "".Equals(_SFZLX) Or _SFZLX Is Nothing Then
-            errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行人的身份证类型不可以为空】")
+            CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行人的身份证类型不可以为空】")
             hasErr = True
         End If
 
@@ -306,14 +306,14 @@ Public Class GsfwjInfo
 
         ' Later checks run only when every highlighted column is filled.
         If isNull Then
-            errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行土黄色列不能为空】")
+            CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行土黄色列不能为空】")
             hasErr = True
             Return False
         End If
 
 
         If "10".Equals(_SFZLX) And Not CommonData.isID(_SFZHM) Then
-            errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行人的身份证号不正确】")
+            CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行人的身份证号不正确】")
             hasErr = True
         End If
 
@@ -322,7 +322,7 @@ Public Class GsfwjInfo
         zjhm = SFZLX + SFZHM
 
         If pSfzhm.Contains(zjhm) Then
-            errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行证照号码存在重复】")
+            CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行证照号码存在重复】")
             hasErr = True
         Else
             Dim tmp As New Microsoft.VisualBasic.Collection
@@ -338,24 +338,24 @@ Public Class GsfwjInfo
         ' _staffs is filled by saveInfo, so this finds a duplicate only if earlier rows were saved
         ' before this row is checked.
         If _staffs.Contains(xmLst) Then
-            errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行姓名为" & _XM & "的人员存在重复】")
+            CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行姓名为" & _XM & "的人员存在重复】")
             hasErr = True
         End If
 
         If Not isChCharecter(_XM) Then
-            errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行人的姓名必须是汉字】")
+            CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行人的姓名必须是汉字】")
             hasErr = True
         End If
 
 
         ' This message does not set hasErr.
         If "".Equals(_WSZMYJDZ) And "邮寄".Equals(_NDWSZSDFS) Then
-            errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行年度完税证明送达方式为邮寄时，完税证明邮寄地址列不能为空】")
+            CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行年度完税证明送达方式为邮寄时，完税证明邮寄地址列不能为空】")
         End If
 
         ' Employees must name exactly the same work unit as nsrmc.
-        If "Y".Equals(_SFGY) AndAlso Not nsrmc.Equals(GZDW) Then
-            errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行人是雇员但工作单位与输入的不一致】")
+        If "Y".Equals(_SFGY) AndAlso Not CommonData.nsrmc.Equals(GZDW) Then
+            CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行人是雇员但工作单位与输入的不一致】")
             hasErr = True
         End If
 

@@ -46,11 +46,11 @@ Public Class LandValueTaxImporter
                     If col = 0 Then
                         ' An unknown property type logs an error and stores "", which also raises
                         ' the empty-cell error below.
-                        If Not CommonData.cons._htZspmTdzzs.Contains((o3rs(col).Value).ToString) Then
+                        If Not CommonData.cons.LandValueAddedTaxItems.Contains((o3rs(col).Value).ToString) Then
                             QY_data.errmsg.add(shtName & i & "行的房产类型为空或不存在.")
                             data.Add("")
                         Else
-                            data.Add(CommonData.cons._htZspmTdzzs(((o3rs(col).Value).ToString())))
+                            data.Add(CommonData.cons.LandValueAddedTaxItems(((o3rs(col).Value).ToString())))
                         End If
                     Else
                         data.Add(changeStr(o3rs(col).Value))

@@ -56,8 +56,8 @@ Public Class LoadReports
 					If i >= 1 And i <= 5 And Not "".Equals(tmp_val) Then
 						Select Case i
 							Case 1
-								If CommonData.cons._htZZLX.Contains(tmp_val) Then
-									tmp_val = CStr(CommonData.cons._htZZLX(tmp_val))
+								If CommonData.cons.TaxCollectionTypes.Contains(tmp_val) Then
+									tmp_val = CStr(CommonData.cons.TaxCollectionTypes(tmp_val))
 								Else
 									CommonData.errMsg.Add("【扣缴个人所得税报告表：第[" & rowcount & "]行""证照类型""必须从下拉列表中选择】")
 									CommonData.hasErr = True
@@ -71,8 +71,8 @@ Public Class LoadReports
 								End If
 							Case 4
 								tmp_ssxm = tmp_val
-								If CommonData.cons._htSDXM.Contains(tmp_val) Then
-									tmp_val = CStr(CommonData.cons._htSDXM(tmp_val))
+								If CommonData.cons.DeclarationItems.Contains(tmp_val) Then
+									tmp_val = CStr(CommonData.cons.DeclarationItems(tmp_val))
 								Else
 									CommonData.errMsg.Add("【扣缴个人所得税报告表：第[" & rowcount & "]行""所得项目""必须从下拉列表中选择】")
 									CommonData.hasErr = True
@@ -81,8 +81,8 @@ Public Class LoadReports
 								tmp_ssxm_mx = tmp_val
 								' Details are looked up by the raw detail text, then "-", then the
 								' raw item text. Column 4 must therefore be read before column 5.
-								If CommonData.cons._htSDXM_MX.Contains(String.Concat(tmp_val, "-", tmp_ssxm)) Then
-									tmp_val = CStr(CommonData.cons._htSDXM_MX(String.Concat(tmp_val, "-", tmp_ssxm)))
+								If CommonData.cons.DeclarationItemDetails.Contains(String.Concat(tmp_val, "-", tmp_ssxm)) Then
+									tmp_val = CStr(CommonData.cons.DeclarationItemDetails(String.Concat(tmp_val, "-", tmp_ssxm)))
 								Else
 									CommonData.errMsg.Add("【扣缴个人所得税报告表：第[" & rowcount & "]行""项目明细""必须从下拉列表中选择】")
 									CommonData.hasErr = True

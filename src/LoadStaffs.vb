@@ -74,9 +74,9 @@ Public Class LoadStaffs
                         ' not the displayed text.
                         Select Case i1
                             Case 2
-                                If CommonData.cons._htZZLX.Contains(v) Then
+                                If CommonData.cons.TaxCollectionTypes.Contains(v) Then
 
-                                    v = CommonData.cons._htZZLX(v)
+                                    v = CommonData.cons.TaxCollectionTypes(v)
                                 Else
 
                                     CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & count & "]行""证照类型""必须从下拉列表中选择】")
@@ -85,9 +85,9 @@ Public Class LoadStaffs
                                 End If
 
                             Case 4
-                                If CommonData.cons._htZy.Contains(v) Then
+                                If CommonData.cons.Summaries.Contains(v) Then
 
-                                    v = CommonData.cons._htZy(v)
+                                    v = CommonData.cons.Summaries(v)
                                 Else
 
                                     CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & count & "]行""职业""必须从下拉列表中选择】")
@@ -96,9 +96,9 @@ Public Class LoadStaffs
                                 End If
 
                             Case 5
-                                If CommonData.cons._htZw.Contains(v) Then
+                                If CommonData.cons.Positions.Contains(v) Then
 
-                                    v = CommonData.cons._htZw(v)
+                                    v = CommonData.cons.Positions(v)
                                 Else
 
                                     CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & count & "]行""职务""必须从下拉列表中选择】")
@@ -303,9 +303,9 @@ Public Class LoadStaffs
                         ifBreak2 = False
                         Select Case i1
                             Case 3
-                                If CommonData.cons._htZZLX.Contains(v) Then
+                                If CommonData.cons.TaxCollectionTypes.Contains(v) Then
 
-                                    v = CommonData.cons._htZZLX(v)
+                                    v = CommonData.cons.TaxCollectionTypes(v)
                                 Else
                                     CommonData.errMsg.Add("【外籍人员信息子模板：第[" & count & "]行""证照类型""必须从下拉列表中选择】")
                                     CommonData.hasErr = True
@@ -333,9 +333,9 @@ Public Class LoadStaffs
                                 End If
 
                             Case 18
-                                If CommonData.cons._htZy.Contains(v) Then
+                                If CommonData.cons.Summaries.Contains(v) Then
 
-                                    v = CommonData.cons._htZy(v)
+                                    v = CommonData.cons.Summaries(v)
                                 Else
 
                                     CommonData.errMsg.Add("【外籍人员信息子模板：第[" & count & "]行""职业""必须从下拉列表中选择】")
@@ -343,9 +343,9 @@ Public Class LoadStaffs
                                 End If
 
                             Case 19
-                                If CommonData.cons._htZw.Contains(v) Then
+                                If CommonData.cons.Positions.Contains(v) Then
 
-                                    v = CommonData.cons._htZw(v)
+                                    v = CommonData.cons.Positions(v)
                                 Else
 
                                     CommonData.errMsg.Add("【外籍人员信息子模板：第[" & count & "]行""境内职务""必须从下拉列表中选择】")

@@ -163,14 +163,14 @@ Public Class MainForm
         ' nsrInfo and the combo list are built in the same loop, so both use the same index.
         Dim temp As String = nsrInfo(TaxpayerCombo.SelectedIndex)
         Dim items() As String = temp.Split(vbTab)
-        nsrsbh = items(0)
-        nsrmc = items(1)
+        QY_data.nsrsbh = items(0)
+        QY_data.nsrmc = items(1)
         '检查减免优惠已存在
-        Dim jmyys As Collection = getJmyyLst(items(items.Length - 1))
-        setWfbSbData(items(items.Length - 2), jmyys)
+        Dim jmyys As Collection = QY_common.getJmyyLst(items(items.Length - 1))
+        QY_common.setWfbSbData(items(items.Length - 2), jmyys)
         info = items
-        txt_nsrmc.Text = nsrmc
-        txt_nsrsbh.Text = nsrsbh
+        txt_nsrmc.Text = QY_data.nsrmc
+        txt_nsrsbh.Text = QY_data.nsrsbh
         ls_frm2.config()
 
         ls_frm4.config()

@@ -353,19 +353,19 @@ Public Class NonSalaryIncomeRecord
         ''------------必填项目-----------
         ''姓名
         If "".Equals(_XM) Or _XM Is Nothing Then
-            errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的" & "姓名不可以为空】")
+            CommonData.errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的" & "姓名不可以为空】")
             hasErr = True
             cRet = False
         End If
         ''证件类型
         If "".Equals(_ZJLX) Or _ZJLX Is Nothing Then
-            errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的" & "身份证类型不可以为空】")
+            CommonData.errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的" & "身份证类型不可以为空】")
             hasErr = True
             cRet = False
         End If
         ''证件号码
         If "".Equals(_ZJHM) Or _ZJHM Is Nothing Then
-            errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的" & "身份证件号码不可以为空】")
+            CommonData.errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行人的" & "身份证件号码不可以为空】")
             hasErr = True
             cRet = False
         End If
@@ -375,7 +375,7 @@ Public Class NonSalaryIncomeRecord
         ' are reported as duplicates.
         Dim tmpSfzhmkey As String = _ZJLX & _ZJHM & _XMMX
         If pSfzhm.Contains(tmpSfzhmkey) Then
-            errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行" &
+            CommonData.errMsg.Add("【" & tabNm & "模板：第[" & pId & "]行" &
                              "证照号码存在重复】")
             hasErr = True
             cRet = False
@@ -399,11 +399,11 @@ Public Class NonSalaryIncomeRecord
             ' A person found only in _statffWs ends the check here with False, before the income
             ' checks.
             If _statffWs.Contains(ryKey) Then
-                errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，只能填写非外籍人员相关信息】")
+                CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，只能填写非外籍人员相关信息】")
                 hasErr = True
                 Return False
             Else
-                errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM & "，姓名为" _
+                CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM & "，姓名为" _
                            & _XM & "的人员在员工信息表中不存在】")
                 hasErr = True
                 cRet = False
@@ -419,7 +419,7 @@ Public Class NonSalaryIncomeRecord
 
         ''1人之下所缴唯一
         If Not ryIncome.Contains(_XMMX) Then
-            errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM &
+            CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM &
                               "，姓名为" _
                            & _XM & "的人员明细项目存在重复】")
             hasErr = True

@@ -45,16 +45,16 @@ Public Class QY_SDSB_2015
                 Dim tmpStr As Object = oRst.Fields(3).Value
                 If IsDBNull(tmpStr) Then
                     If (0 <> changeStr(oRst.Fields(6).Value)) Then
-                        CommonData.errMsg.Add("【" & r & "：第[" & jzdm & "]行,如果本期金额填写,那么" & Chr(34) & "减免原因" & Chr(34) & "必须选择】")
+                        QY_data.errmsg.Add("【" & r & "：第[" & jzdm & "]行,如果本期金额填写,那么" & Chr(34) & "减免原因" & Chr(34) & "必须选择】")
                         CommonData.hasErr = True
                     End If
                     tmpc.Add(New String() {jzdm, ""}, jzdm)
                 Else
                     ' An unknown reason is still stored as its raw text after the error is logged.
-                    If CommonData.cons._htJMYY.Contains(tmpStr) Then
-                        tmpStr = CommonData.cons._htJMYY(tmpStr)
+                    If CommonData.cons.ExemptionReasons.Contains(tmpStr) Then
+                        tmpStr = CommonData.cons.ExemptionReasons(tmpStr)
                     Else
-                        CommonData.errMsg.Add("【" & r & "：第[8]行" & Chr(34) & "减免原因" & Chr(34) & "必须从下拉列表中选择】")
+                        QY_data.errmsg.Add("【" & r & "：第[8]行" & Chr(34) & "减免原因" & Chr(34) & "必须从下拉列表中选择】")
                         CommonData.hasErr = True
                     End If
                     tmpc.Add(New Object() {jzdm, tmpStr}, jzdm)
@@ -72,14 +72,14 @@ Public Class QY_SDSB_2015
                 jzdm = "24"
                 Dim tmpStr As Object = oRst.Fields(3).Value
                 If IsDBNull(tmpStr) Then
-                    CommonData.errMsg.Add("【" & r & "：第[" & jzdm & "]行," & Chr(34) & "行业" & Chr(34) & "必须选择】")
+                    QY_data.errmsg.Add("【" & r & "：第[" & jzdm & "]行," & Chr(34) & "行业" & Chr(34) & "必须选择】")
                     CommonData.hasErr = True
                     tmpc.Add(New String() {jzdm, ""}, jzdm)
                 Else
-                    If CommonData.cons._htHY_MX.Contains(tmpStr) Then
-                        tmpStr = CommonData.cons._htHY_MX(tmpStr)
+                    If CommonData.cons.IndustryDetails.Contains(tmpStr) Then
+                        tmpStr = CommonData.cons.IndustryDetails(tmpStr)
                     Else
-                        CommonData.errMsg.Add("【" & r & "：第[" & jzdm & "]行" & Chr(34) & "行业" & Chr(34) & "必须从下拉列表中选择】")
+                        QY_data.errmsg.Add("【" & r & "：第[" & jzdm & "]行" & Chr(34) & "行业" & Chr(34) & "必须从下拉列表中选择】")
                         CommonData.hasErr = True
                     End If
                     tmpc.Add(New Object() {jzdm, tmpStr}, jzdm)

@@ -87,28 +87,28 @@ Public Class QY_TDSYS
                 ' Column k is stored at al(k + 1) because al(0) holds xh.
                 For k = 0 To 10
                     If k = 1 Then
-                        If Not CommonData.cons._htZspmTdsys.Contains(rs.Fields(k).Value.ToString) Then
+                        If Not CommonData.cons.LandUseTaxItems.Contains(rs.Fields(k).Value.ToString) Then
                             QY_data.errmsg.add(shtName & index & "行的土地等级为空或不存在.")
                             al.Add("")
                         Else
-                            tdxz = CommonData.cons._htZspmTdsys.Item(rs.Fields(k).Value.ToString)
+                            tdxz = CommonData.cons.LandUseTaxItems.Item(rs.Fields(k).Value.ToString)
                             al.Add(tdxz)
                         End If
                     ElseIf k = 2 Then
                         ' Depends on tdxz set at k = 1. If the level lookup failed, tdxz stays
                         ' empty and the rate key is just "14".
-                        If Not CommonData.cons._htZspm_sl.Contains("14" & tdxz) Then
+                        If Not CommonData.cons.TaxItemRates.Contains("14" & tdxz) Then
                             QY_data.errmsg.add(shtName & index & "行的土地等级对应的单位税额不存在.")
                             al.Add("")
                         Else
-                            al.Add(CommonData.cons._htZspm_sl.Item("14" & tdxz))
+                            al.Add(CommonData.cons.TaxItemRates.Item("14" & tdxz))
                         End If
                     ElseIf k = 6 And Not IsDBNull(rs.Fields(k).Value) Then
-                        If Not CommonData.cons._htJMYY.Contains(rs.Fields(k).Value.ToString) Then
+                        If Not CommonData.cons.ExemptionReasons.Contains(rs.Fields(k).Value.ToString) Then
                             QY_data.errmsg.add(shtName & index & "行的减免性质代码为空或不存在.")
                             al.Add("")
                         Else
-                            al.Add(CommonData.cons._htJMYY.Item(rs.Fields(k).Value.ToString))
+                            al.Add(CommonData.cons.ExemptionReasons.Item(rs.Fields(k).Value.ToString))
                         End If
                     ElseIf k = 0 Or k = 6 Then
                         al.Add(rs.Fields(k).Value.ToString)
@@ -153,47 +153,47 @@ Public Class QY_TDSYS
                 tdxz = ""
                 For k = 0 To 18
                     If k = 2 Then
-                        If Not CommonData.cons._htTdxz.Contains(rs.Fields(k).Value.ToString) Then
+                        If Not CommonData.cons.LandUseTypes.Contains(rs.Fields(k).Value.ToString) Then
                             QY_data.errmsg.add(shtName & index & "行的土地性质为空或不存在.")
                             al.Add("")
                         Else
-                            al.Add(CommonData.cons._htTdxz.Item(rs.Fields(k).Value.ToString))
+                            al.Add(CommonData.cons.LandUseTypes.Item(rs.Fields(k).Value.ToString))
                         End If
                     ElseIf k = 3 Then
-                        If Not CommonData.cons._htTdqdfs.Contains(rs.Fields(k).Value.ToString) Then
+                        If Not CommonData.cons.LandAcquisitionMethods.Contains(rs.Fields(k).Value.ToString) Then
                             QY_data.errmsg.add(shtName & index & "行的土地取得方式为空或不存在.")
                             al.Add("")
                         Else
-                            al.Add(CommonData.cons._htTdqdfs.Item(rs.Fields(k).Value.ToString))
+                            al.Add(CommonData.cons.LandAcquisitionMethods.Item(rs.Fields(k).Value.ToString))
                         End If
                     ElseIf k = 4 Then
-                        If Not CommonData.cons._htTdyt.Contains(rs.Fields(k).Value.ToString) Then
+                        If Not CommonData.cons.LandUsePurposes.Contains(rs.Fields(k).Value.ToString) Then
                             QY_data.errmsg.add(shtName & index & "行的土地用途为空或不存在.")
                             al.Add("")
                         Else
-                            al.Add(CommonData.cons._htTdyt.Item(rs.Fields(k).Value.ToString))
+                            al.Add(CommonData.cons.LandUsePurposes.Item(rs.Fields(k).Value.ToString))
                         End If
                     ElseIf k = 11 Then
-                        If Not CommonData.cons._htZspmTdsys.Contains(rs.Fields(k).Value.ToString) Then
+                        If Not CommonData.cons.LandUseTaxItems.Contains(rs.Fields(k).Value.ToString) Then
                             QY_data.errmsg.add(shtName & index & "行的土地等级为空或不存在.")
                             al.Add("")
                         Else
-                            tdxz = CommonData.cons._htZspmTdsys.Item(rs.Fields(k).Value.ToString)
+                            tdxz = CommonData.cons.LandUseTaxItems.Item(rs.Fields(k).Value.ToString)
                             al.Add(tdxz)
                         End If
                     ElseIf k = 12 Then
-                        If Not CommonData.cons._htZspm_sl.Contains("14" & tdxz) Then
+                        If Not CommonData.cons.TaxItemRates.Contains("14" & tdxz) Then
                             QY_data.errmsg.add(shtName & index & "行的土地等级对应的单位税额不存在.")
                             al.Add("")
                         Else
-                            al.Add(CommonData.cons._htZspm_sl.Item("14" & tdxz))
+                            al.Add(CommonData.cons.TaxItemRates.Item("14" & tdxz))
                         End If
                     ElseIf k = 15 And Not IsDBNull(rs.Fields(k).Value) Then
-                        If Not CommonData.cons._htJMYY.Contains(rs.Fields(k).Value.ToString) Then
+                        If Not CommonData.cons.ExemptionReasons.Contains(rs.Fields(k).Value.ToString) Then
                             QY_data.errmsg.add(shtName & index & "行的减免性质为空或不存在.")
                             al.Add("")
                         Else
-                            al.Add(CommonData.cons._htJMYY.Item(rs.Fields(k).Value.ToString))
+                            al.Add(CommonData.cons.ExemptionReasons.Item(rs.Fields(k).Value.ToString))
                         End If
                     ElseIf k = 0 Or k = 1 Or k = 5 Or k = 15 Then '序号栏//税务机关代码栏
                         al.Add(rs.Fields(k).Value.ToString)

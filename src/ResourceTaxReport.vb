@@ -91,7 +91,7 @@ Public Class ResourceTaxReport
                     If k = 10 Then '计量单位
 
                         If Not dict.Contains(oRs.Fields(k).Value.ToString) Then
-                            errmsg.add(shtName & n & "行的计量单位不能为空或不存在.")
+                            QY_data.errmsg.add(shtName & n & "行的计量单位不能为空或不存在.")
                             ' An empty entry keeps the later columns at their indices.
                             oList.Add("")
                         Else
@@ -118,7 +118,7 @@ Public Class ResourceTaxReport
 
         ' An empty sheet is logged and nothing is queued.
         If 0 = cObject.Count Then
-            errmsg.add(shtName & "申报表不可以为空.")
+            QY_data.errmsg.add(shtName & "申报表不可以为空.")
             Exit Sub
         End If
 
@@ -133,7 +133,7 @@ Public Class ResourceTaxReport
                 If cObject.Contains("1") Then
                     cObject.Item("1").add(CType(dblTmp, String))
                 Else
-                    errmsg.add(shtName & ": 行号必须从1开始.")
+                    QY_data.errmsg.add(shtName & ": 行号必须从1开始.")
                 End If
                 dblTmp = 0
             End If
@@ -148,14 +148,14 @@ Public Class ResourceTaxReport
                 If cObject.Contains(i) Then
                     cObject.Item(i).add("0")
                 Else
-                    errmsg.add(shtName & ": 行号必须按照1，2，3...排序.")
+                    QY_data.errmsg.add(shtName & ": 行号必须按照1，2，3...排序.")
                     Exit For
                 End If
             Next
         Next
 
         aResult.Add(cObject)
-        cwbb.add(aResult)
+        QY_data.cwbb.add(aResult)
 
     End Sub
 
@@ -173,7 +173,7 @@ Public Class ResourceTaxReport
         End If
 
         If Not IsNumeric(changeStr) Then
-            errmsg.add(shtName & ": 中存在非数字字符.")
+            QY_data.errmsg.add(shtName & ": 中存在非数字字符.")
             changeStr = "0"
         End If
 
@@ -186,13 +186,13 @@ Public Class ResourceTaxReport
         Tmp = CInt(equa.Substring(0, equa.IndexOf("=")))
         ' A true result from calc counts as a mismatch.
         If QY_common.calc(ar.ToArray, equa) Then
-            errmsg.add(shtName & ": " & n & "行" & CType(Tmp, String) & "列计算错误.")
+            QY_data.errmsg.add(shtName & ": " & n & "行" & CType(Tmp, String) & "列计算错误.")
         End If
     End Sub
 
     Public Shared Sub equalRlt(ByRef a As Double, ByVal b As Double, ByVal line As Integer, ByVal colm As Integer)
         If Math.Abs(a - b) > 0.01 Then
-            errmsg.add(shtName & ": " & line & "行" & colm & "列计算错误")
+            QY_data.errmsg.add(shtName & ": " & line & "行" & colm & "列计算错误")
         End If
     End Sub
 

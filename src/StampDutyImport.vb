@@ -64,29 +64,29 @@ Public Class StampDutyImport
                 '第2列的处理
                 Do While k < 10
                     If 0 = k Then
-                        If Not CommonData.cons._htZspmYhs.Contains(oRst.Fields(k).Value.ToString) Then
+                        If Not CommonData.cons.ResidentialTaxItems.Contains(oRst.Fields(k).Value.ToString) Then
                             QY_data.errmsg.add(shtName & CStr(i) & "行的应税凭证为空或不存在.")
                             arrtmp.Add("")
                         Else
-                            s = CommonData.cons._htZspmYhs.Item(oRst.Fields(k).Value.ToString)
+                            s = CommonData.cons.ResidentialTaxItems.Item(oRst.Fields(k).Value.ToString)
                             arrtmp.Add(s)
                         End If
                     ElseIf 4 = k Then
 
                         ' s comes from this row's column-0 lookup. If that lookup failed, s is
                         ' empty and only "09" is looked up.
-                        If Not CommonData.cons._htZspm_sl.Contains("09" & s) Then
+                        If Not CommonData.cons.TaxItemRates.Contains("09" & s) Then
                             QY_data.errmsg.add(shtName & CStr(i) & "行的应税凭证对应的税率不存在.")
                             arrtmp.Add("")
                         Else
-                            arrtmp.Add(CommonData.cons._htZspm_sl.Item("09" & s))
+                            arrtmp.Add(CommonData.cons.TaxItemRates.Item("09" & s))
                         End If
                     ElseIf 7 = k And Not IsDBNull(oRst.Fields(k).Value) Then
-                        If Not CommonData.cons._htJMYY.Contains(oRst.Fields(k).Value.ToString) Then
+                        If Not CommonData.cons.ExemptionReasons.Contains(oRst.Fields(k).Value.ToString) Then
                             QY_data.errmsg.add(shtName & CStr(i) & "行的减免性质为空或不存在.")
                             arrtmp.Add("")
                         Else
-                            arrtmp.Add(CommonData.cons._htJMYY.Item(oRst.Fields(k).Value.ToString))
+                            arrtmp.Add(CommonData.cons.ExemptionReasons.Item(oRst.Fields(k).Value.ToString))
                         End If
                     ElseIf 7 = k Then
                         arrtmp.Add(oRst.Fields(k).Value.ToString)

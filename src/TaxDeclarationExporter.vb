@@ -54,12 +54,12 @@ Public Class TaxDeclarationExporter
                                 If (cnst.TaxCollectionTypes.contains(oRst.Fields(jc + 1).Value.ToString)) Then
                                     sub1.Add(cnst.TaxCollectionTypes(oRst.Fields(jc + 1).Value.ToString))
                                 Else
-                                    errmsg.add(shtName & ": 证照类型有误.")
+                                    QY_data.errmsg.add(shtName & ": 证照类型有误.")
                                     sub1.Add("")
                                 End If
                             ElseIf (lineNum = 3 And 2 = jc) Then
                                 If regex.Matches(oRst.Fields(jc + 1).Value.ToString).Count = 1 Then
-                                    errmsg.add(shtName & ": 邮编输入有误.")
+                                    QY_data.errmsg.add(shtName & ": 邮编输入有误.")
                                     sub1.Add(oRst.Fields(jc + 1).Value.ToString)
                                 Else
                                     ' An empty postal code is accepted. Otherwise it must be
@@ -67,13 +67,13 @@ Public Class TaxDeclarationExporter
                                     If ("".Equals(oRst.Fields(jc + 1).Value.ToString) Or (6 = oRst.Fields(jc + 1).Value.ToString.Length And IsNumeric(oRst.Fields(jc + 1).Value))) Then
                                         sub1.Add(oRst.Fields(jc + 1).Value.ToString)
                                     Else
-                                        errmsg.add(shtName & ": 邮编输入有误.")
+                                        QY_data.errmsg.add(shtName & ": 邮编输入有误.")
                                         sub1.Add("")
                                     End If
                                 End If
                             ElseIf (lineNum = 4 And 2 = jc) Then
                                 If regex.Matches(oRst.Fields(jc + 1).Value.ToString).Count = 1 Then
-                                    errmsg.add(shtName & ": 电话号码输入有误.")
+                                    QY_data.errmsg.add(shtName & ": 电话号码输入有误.")
                                     sub1.Add(oRst.Fields(jc + 1).Value.ToString)
                                 Else
                                     ' Anything up to 18 characters passes, including an empty
@@ -81,19 +81,19 @@ Public Class TaxDeclarationExporter
                                     If (18 >= oRst.Fields(jc + 1).Value.ToString.Length) Then
                                         sub1.Add(oRst.Fields(jc + 1).Value.ToString)
                                     Else
-                                        errmsg.add(shtName & ": 电话号码输入有误.")
+                                        QY_data.errmsg.add(shtName & ": 电话号码输入有误.")
                                         sub1.Add("")
                                     End If
                                 End If
                             ElseIf (lineNum = 5 And 2 = jc) Then
                                 If regex.Matches(oRst.Fields(jc + 1).Value.ToString).Count = 1 Then
-                                    errmsg.add(shtName & ": 银行账号输入有误.")
+                                    QY_data.errmsg.add(shtName & ": 银行账号输入有误.")
                                     sub1.Add(oRst.Fields(jc + 1).Value.ToString)
                                 Else
                                     If (18 >= oRst.Fields(jc + 1).Value.ToString.Length) Then
                                         sub1.Add(oRst.Fields(jc + 1).Value.ToString)
                                     Else
-                                        errmsg.add(shtName & ": 银行账号输入有误.")
+                                        QY_data.errmsg.add(shtName & ": 银行账号输入有误.")
                                         sub1.Add("")
                                     End If
                                 End If
@@ -123,7 +123,7 @@ Public Class TaxDeclarationExporter
             ' sub1(5) its number. "10" selects the ID-card check.
             If sub1.Item(3) = "10" Then
                 If Not CommonData.isID(sub1(5)) Then
-                    errmsg.add(shtName & ": 身份证的证照号码有误.")
+                    QY_data.errmsg.add(shtName & ": 身份证的证照号码有误.")
                 End If
             End If
 
@@ -136,7 +136,7 @@ Public Class TaxDeclarationExporter
 
             ' This is the last step inside Try, so any exception above leaves cwbb without this
             ' sheet.
-            cwbb.add(sheetData)
+            QY_data.cwbb.add(sheetData)
         Catch ex As Exception
 
         Finally
@@ -193,7 +193,7 @@ Public Class TaxDeclarationExporter
                         If (cnst.TaxCollectionTypes.contains(oRst.Fields(1).Value.ToString)) Then
                             sub1.Add(cnst.TaxCollectionTypes(oRst.Fields(1).Value.ToString))
                         Else
-                            errmsg.add(shtName & ": 身份证照类型有误.")
+                            QY_data.errmsg.add(shtName & ": 身份证照类型有误.")
                             sub1.Add("")
                         End If
                         sub1.Add(oRst.Fields(4).Value.ToString)
@@ -201,13 +201,13 @@ Public Class TaxDeclarationExporter
                         If (cnst._htGj.contains(oRst.Fields(1).Value.ToString)) Then
                             sub1.Add(cnst._htGj(oRst.Fields(1).Value.ToString))
                         Else
-                            errmsg.add(shtName & ": 国籍有误.")
+                            QY_data.errmsg.add(shtName & ": 国籍有误.")
                             sub1.Add("")
                         End If
                         If hashSet.Contains(oRst.Fields(4).Value.ToString) Then
                             sub1.Add(hashSet(oRst.Fields(4).Value.ToString))
                         Else
-                            errmsg.add(shtName & ": 经营类型有误.")
+                            QY_data.errmsg.add(shtName & ": 经营类型有误.")
                             sub1.Add("")
                         End If
 
@@ -236,7 +236,7 @@ Public Class TaxDeclarationExporter
                     sub1.Add(changeStr(oRst.Fields(4).Value.ToString))
                     If sub1.Item(1) = "10" Then
                         If Not CommonData.isID(sub1(2)) Then
-                            errmsg.add(shtName & "身份证的证照号码有误.")
+                            QY_data.errmsg.add(shtName & "身份证的证照号码有误.")
                         End If
                     End If
                     il = 6
@@ -270,7 +270,7 @@ Public Class TaxDeclarationExporter
             oRst.Close()
 
             sheetData.Add(t_sheet)
-            cwbb.add(sheetData)
+            QY_data.cwbb.add(sheetData)
         Catch ex As Exception
 
         Finally
@@ -322,7 +322,7 @@ Public Class TaxDeclarationExporter
                         If (cnst.TaxCollectionTypes.contains(oRst.Fields(1).Value.ToString)) Then
                             sub1.Add(cnst.TaxCollectionTypes(oRst.Fields(1).Value.ToString))
                         Else
-                            errmsg.add(shtName & ": 身份证照类型有误.")
+                            QY_data.errmsg.add(shtName & ": 身份证照类型有误.")
                             sub1.Add("")
                         End If
                         sub1.Add(oRst.Fields(3).Value.ToString)
@@ -330,13 +330,13 @@ Public Class TaxDeclarationExporter
                         If (cnst._htGj.contains(oRst.Fields(1).Value.ToString)) Then
                             sub1.Add(cnst._htGj(oRst.Fields(1).Value.ToString))
                         Else
-                            errmsg.add(shtName & ": 国籍有误.")
+                            QY_data.errmsg.add(shtName & ": 国籍有误.")
                             sub1.Add("")
                         End If
                         If hashSet.Contains(oRst.Fields(3).Value.ToString) Then
                             sub1.Add(hashSet(oRst.Fields(3).Value.ToString))
                         Else
-                            errmsg.add(shtName & ": 经营类型有误.")
+                            QY_data.errmsg.add(shtName & ": 经营类型有误.")
                             sub1.Add("")
                         End If
 
@@ -352,7 +352,7 @@ Public Class TaxDeclarationExporter
                     sub1.Add(changeStr(oRst.Fields(3).Value.ToString))
                     If sub1.Item(1) = "10" Then
                         If Not CommonData.isID(sub1(2)) Then
-                            errmsg.add(shtName & "身份证的证照号码有误.")
+                            QY_data.errmsg.add(shtName & "身份证的证照号码有误.")
                         End If
                     End If
                     il = 6
@@ -392,7 +392,7 @@ Public Class TaxDeclarationExporter
             oRst.Close()
             sheetData.Add(t_sheet)
 
-            cwbb.add(sheetData)
+            QY_data.cwbb.add(sheetData)
         Catch ex As Exception
 
         Finally
@@ -423,7 +423,7 @@ Public Class TaxDeclarationExporter
         ' Any other non-numeric text logs one error for each cell and is replaced by "0", so the
         ' arithmetic checks still run.
         If Not IsNumeric(ret) Then
-            errmsg.add(shtName & ": 中存在非数字字符.")
+            QY_data.errmsg.add(shtName & ": 中存在非数字字符.")
             ret = "0"
         End If
         Return ret
@@ -435,7 +435,7 @@ Public Class TaxDeclarationExporter
     ''' </summary>
     Public Shared Sub equalRlt(ByRef a As Double, ByVal b As Double, ByVal line As Integer)
         If Math.Abs(a - b) > 0.01 Then
-            errmsg.add(shtName & ": " & line & "行计算错误")
+            QY_data.errmsg.add(shtName & ": " & line & "行计算错误")
         End If
     End Sub
 

@@ -109,26 +109,26 @@ Public Class TaxDeclarationImporter
                 ' the tax rate is looked up from its code.
                 For j = 1 To 13
                     If j = 3 Then
-                        If Not CommonData.cons._htZspmCcs.Contains(rs.Fields(j).Value.ToString) Then
+                        If Not CommonData.cons.VehicleTaxItems.Contains(rs.Fields(j).Value.ToString) Then
                             QY_data.errmsg.add(shtName & i & "行的征收品目为空或不存在.")
                             al.Add("")
                         Else
-                            cc1sl = CommonData.cons._htZspmCcs.Item(rs.Fields(j).Value.ToString)
+                            cc1sl = CommonData.cons.VehicleTaxItems.Item(rs.Fields(j).Value.ToString)
                             al.Add(cc1sl)
                         End If
                     ElseIf j = 6 Then
-                        If Not CommonData.cons._htZspm_sl.Contains("08" & cc1sl) Then
+                        If Not CommonData.cons.TaxItemRates.Contains("08" & cc1sl) Then
                             QY_data.errmsg.add(shtName & i & "行的征收品目对应的税率不存在.")
                             al.Add("")
                         Else
-                            al.Add(CommonData.cons._htZspm_sl("08" & cc1sl))
+                            al.Add(CommonData.cons.TaxItemRates("08" & cc1sl))
                         End If
                     ElseIf j = 9 And Not IsDBNull(rs.Fields(j).Value) Then
-                        If Not CommonData.cons._htJMYY.Contains(rs.Fields(j).Value.ToString) Then
+                        If Not CommonData.cons.ExemptionReasons.Contains(rs.Fields(j).Value.ToString) Then
                             QY_data.errmsg.add(shtName & i & "行的减免性质为空或不存在.")
                             al.Add("")
                         Else
-                            al.Add(CommonData.cons._htJMYY(rs.Fields(j).Value.ToString))
+                            al.Add(CommonData.cons.ExemptionReasons(rs.Fields(j).Value.ToString))
                         End If
                     ElseIf j = 1 Or j = 4 Or j = 2 Or j = 10 Or j = 9 Then
                         al.Add(rs.Fields(j).Value.ToString)
@@ -190,11 +190,11 @@ Public Class TaxDeclarationImporter
 
                 For j = 1 To 11
                     If j = 3 Then
-                        If Not CommonData.cons._htZspmCcs.Contains(rs.Fields(j).Value.ToString) Then
+                        If Not CommonData.cons.VehicleTaxItems.Contains(rs.Fields(j).Value.ToString) Then
                             QY_data.errmsg.add(shtName & i & "行的车辆类型为空或不存在.")
                             al.Add("")
                         Else
-                            al.Add(CommonData.cons._htZspmCcs.Item(rs.Fields(j).Value.ToString))
+                            al.Add(CommonData.cons.VehicleTaxItems.Item(rs.Fields(j).Value.ToString))
                         End If
                     ElseIf j = 6 Then
                         al.Add(CommonData.dateFormat(rs.Fields(j)))
@@ -242,11 +242,11 @@ Public Class TaxDeclarationImporter
 
                 For j = 1 To 13
                     If j = 3 Then
-                        If Not CommonData.cons._htZspmCcs.Contains(rs.Fields(j).Value.ToString) Then
+                        If Not CommonData.cons.VehicleTaxItems.Contains(rs.Fields(j).Value.ToString) Then
                             QY_data.errmsg.add(shtName & i & "行的船舶类型为空或不存在.")
                             al.Add("")
                         Else
-                            al.Add(CommonData.cons._htZspmCcs.Item(rs.Fields(j).Value.ToString))
+                            al.Add(CommonData.cons.VehicleTaxItems.Item(rs.Fields(j).Value.ToString))
                         End If
                     ElseIf j = 11 Or j = 12 Or j = 13 Then
                         al.Add(changeStr(rs.Fields(j).Value))

@@ -50,11 +50,11 @@ Public Class TaxReliefSheet
                     arYY.Add("36")
                     If IsDBNull(oRst.Fields(1).Value) Then
                         arYY.Add("")
-                    ElseIf Not cons._htJMYY.Contains(oRst.Fields(1).Value.ToString) Then
+                    ElseIf Not cons.ExemptionReasons.Contains(oRst.Fields(1).Value.ToString) Then
                         QY_data.errmsg.add(shtName & m & "行的减免性质代码为空或不存在.")
                         arYY.Add("")
                     Else
-                        arYY.Add(cons._htJMYY.Item(oRst.Fields(1).Value.ToString))
+                        arYY.Add(cons.ExemptionReasons.Item(oRst.Fields(1).Value.ToString))
                     End If
                     cT.Add(arYY, "36")
                 End If
