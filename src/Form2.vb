@@ -6,16 +6,13 @@ Public Class Form2
     Dim pic_hasEnter(20) As PictureBox
 
     ''' <summary>
-    ''' Shared handler for filled-side buttons. Only buttons 00 to 06 are wired here, and the
-    ''' button's slot number equals the entry's position in hasEnteredLst.
+    ''' Shared handler for filled-side buttons. The button's slot number equals the entry's
+    ''' position in hasEnteredLst.
     ''' </summary>
-    Private Sub btn_hasEnder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_hasEnter_00.Click, btn_hasEnter_01.Click, btn_hasEnter_02.Click, btn_hasEnter_03.Click, btn_hasEnter_04.Click, btn_hasEnter_05.Click, btn_hasEnter_06.Click
+    Private Sub btn_hasEnder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_hasEnter_00.Click, btn_hasEnter_01.Click, btn_hasEnter_02.Click, btn_hasEnter_03.Click, btn_hasEnter_04.Click, btn_hasEnter_05.Click, btn_hasEnter_06.Click, btn_hasEnter_07.Click, btn_hasEnter_08.Click, btn_hasEnter_09.Click, btn_hasEnter_10.Click, btn_hasEnter_11.Click, btn_hasEnter_12.Click, btn_hasEnter_13.Click, btn_hasEnter_14.Click, btn_hasEnter_15.Click, btn_hasEnter_16.Click, btn_hasEnter_17.Click, btn_hasEnter_18.Click, btn_hasEnter_19.Click
         Dim click As Button = sender
         Dim index As Int16 '按钮的下标
-        ' Substring(14) skips the 13-character prefix plus the first digit, so only the last digit
-        ' is read. For example, "btn_hasEnter_05" gives "5" and then 5. This holds only for the
-        ' single-digit slots 00 to 09.
-        index = Val(click.Name.Substring(14)) 'btn_hasEnter_
+        index = Val(click.Name.Substring(13)) 'btn_hasEnter_
 
         ' An entry whose sheet is already open is not opened a second time.
         If hasEnteredLst(index).isOpen Then
@@ -38,12 +35,11 @@ Public Class Form2
     ''' Moves an unfilled entry to the filled side. It copies its sheet into the data folder, opens
     ''' it and shifts the remaining unfilled buttons left to close the gap.
     ''' </summary>
-    Private Sub btn_notEnder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_notEnter_00.Click, btn_notEnter_01.Click, btn_notEnter_02.Click, btn_notEnter_03.Click, btn_notEnter_04.Click, btn_notEnter_05.Click, btn_notEnter_06.Click
+    Private Sub btn_notEnder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_notEnter_00.Click, btn_notEnter_01.Click, btn_notEnter_02.Click, btn_notEnter_03.Click, btn_notEnter_04.Click, btn_notEnter_05.Click, btn_notEnter_06.Click, btn_notEnter_07.Click, btn_notEnter_08.Click, btn_notEnter_09.Click, btn_notEnter_10.Click, btn_notEnter_11.Click, btn_notEnter_12.Click, btn_notEnter_13.Click, btn_notEnter_14.Click, btn_notEnter_15.Click, btn_notEnter_16.Click, btn_notEnter_17.Click, btn_notEnter_18.Click, btn_notEnter_19.Click
 
         Dim click As Button = sender
         Dim index As Int16 '按钮的下标
-        ' Same last-digit rule as the filled side. "btn_notEnter_03" gives 3.
-        index = Val(click.Name.Substring(14)) 'btn_notEnter_
+        index = Val(click.Name.Substring(13)) 'btn_notEnter_
         If notEnteredLst(index).isOpen Then
             Exit Sub
         End If
@@ -593,14 +589,13 @@ Public Class Form2
         End If
     End Sub
     ''' <summary>
-    ''' Deletes a filled entry's sheet and moves the entry back to the unfilled side. Only icons 00
-    ''' to 09 are wired, and the index uses the same last-digit rule.
+    ''' Deletes a filled entry's sheet and moves the entry back to the unfilled side.
     ''' </summary>
-    Private Sub pic_hasEnter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pic_hasEnter_00.Click, pic_hasEnter_01.Click, pic_hasEnter_02.Click, pic_hasEnter_03.Click, pic_hasEnter_04.Click, pic_hasEnter_05.Click, pic_hasEnter_06.Click, pic_hasEnter_07.Click, pic_hasEnter_08.Click, pic_hasEnter_09.Click
+    Private Sub pic_hasEnter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pic_hasEnter_00.Click, pic_hasEnter_01.Click, pic_hasEnter_02.Click, pic_hasEnter_03.Click, pic_hasEnter_04.Click, pic_hasEnter_05.Click, pic_hasEnter_06.Click, pic_hasEnter_07.Click, pic_hasEnter_08.Click, pic_hasEnter_09.Click, pic_hasEnter_10.Click, pic_hasEnter_11.Click, pic_hasEnter_12.Click, pic_hasEnter_13.Click, pic_hasEnter_14.Click, pic_hasEnter_15.Click, pic_hasEnter_16.Click, pic_hasEnter_17.Click, pic_hasEnter_18.Click, pic_hasEnter_19.Click
 
         Dim click As PictureBox = sender
         Dim index As Int16 '图片的下标
-        index = Val(click.Name.Substring(14)) 'pic_hasEnter_
+        index = Val(click.Name.Substring(13)) 'pic_hasEnter_
         ' An entry whose sheet is open cannot be deleted.
         If hasEnteredLst(index).isOpen Then
             Exit Sub

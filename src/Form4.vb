@@ -2,7 +2,7 @@ Option Explicit On
 
 Public Class Form4
     Private fileLst() As String
-    Private btn_hasEnter(0 To 9) As Button
+    Private btn_hasEnter(0 To 19) As Button
     ''' <summary>
     ''' Folder path length plus one for the separating backslash.
     ''' </summary>
@@ -22,6 +22,9 @@ Public Class Form4
         btn_hasEnter(7).Visible = False
         btn_hasEnter(8).Visible = False
         btn_hasEnter(9).Visible = False
+        For i As Integer = 10 To 19
+            btn_hasEnter(i).Visible = False
+        Next
 
         '检索所属时期存在哪些维护表
         Dim path As String = Application.StartupPath & "\data\" & QY_data.nsrsbh & "_" & __sssq.Value.ToString("yyyyMM")
@@ -46,6 +49,7 @@ Public Class Form4
         btn_hasEnter(7) = btn_hasEnter_07
         btn_hasEnter(8) = btn_hasEnter_08
         btn_hasEnter(9) = btn_hasEnter_09
+        addButtons()
 
         If "".Equals(QY_data.nsrsbh) Then
             ' The handler is attached only after Value is set, so setting the start month does not
@@ -68,6 +72,7 @@ Public Class Form4
     ''' </summary>
     Private Sub reloadData(ByVal path As String, ByVal pathLn As Int16)
         fileLst = System.IO.Directory.GetFiles(path)
+        Dim n As Integer = 0 '已用按钮数
         For i As Integer = 0 To fileLst.Length - 1
             ' Drops the folder prefix plus its backslash and a four-character extension, e.g.
             ' "...\123_201208\wfb.txt" gives "wfb".
@@ -84,14 +89,16 @@ Public Class Form4
                     End If
                 Next
 
-                ' Button i always stands for fileLst(i), which the click handler relies on to find
-                ' the file.
-                btn_hasEnter(i).Text = "无附表申报"
-                btn_hasEnter(i).Visible = True
+                ' The button's Tag holds the index of its file in fileLst.
+                btn_hasEnter(n).Text = "无附表申报"
             ElseIf CommonData.cons._Btn_Nm.Contains(tabNm) Then
-                btn_hasEnter(i).Text = CommonData.cons._Btn_Nm(tabNm)
-                btn_hasEnter(i).Visible = True
+                btn_hasEnter(n).Text = CommonData.cons._Btn_Nm(tabNm)
+            Else
+                Continue For
             End If
+            btn_hasEnter(n).Tag = i
+            btn_hasEnter(n).Visible = True
+            n += 1
         Next
     End Sub
 
@@ -99,6 +106,20 @@ Public Class Form4
     ''' <summary>
     ''' Fills the button array itself so it works even if called before Load.
     ''' </summary>
+    ''' <summary>
+    ''' 设计器的10个按钮之外，在右侧再建10个按钮
+    ''' </summary>
+    Private Sub addButtons()
+        For i As Integer = 10 To 19
+            If btn_hasEnter(i) Is Nothing Then
+                btn_hasEnter(i) = New Button With {.Size = btn_hasEnter_00.Size, .Visible = False,
+                    .Location = New Point(btn_hasEnter(i - 10).Left + 170, btn_hasEnter(i - 10).Top)}
+                AddHandler btn_hasEnter(i).Click, AddressOf btn_hasEnter_Click
+                Controls.Add(btn_hasEnter(i))
+            End If
+        Next
+    End Sub
+
     Public Sub config()
         '设置所有报表
         btn_hasEnter(0) = btn_hasEnter_00
@@ -111,6 +132,7 @@ Public Class Form4
         btn_hasEnter(7) = btn_hasEnter_07
         btn_hasEnter(8) = btn_hasEnter_08
         btn_hasEnter(9) = btn_hasEnter_09
+        addButtons()
 
         '隐藏所有按钮
         btn_hasEnter(0).Visible = False
@@ -123,6 +145,9 @@ Public Class Form4
         btn_hasEnter(7).Visible = False
         btn_hasEnter(8).Visible = False
         btn_hasEnter(9).Visible = False
+        For i As Integer = 10 To 19
+            btn_hasEnter(i).Visible = False
+        Next
 
         ' With no taxpayer id, no folder is scanned and all buttons stay hidden.
         If "".Equals(QY_data.nsrsbh) Then Return
@@ -137,9 +162,7 @@ Public Class Form4
 
     Private Sub btn_hasEnter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_hasEnter_09.Click, btn_hasEnter_08.Click, btn_hasEnter_07.Click, btn_hasEnter_06.Click, btn_hasEnter_05.Click, btn_hasEnter_04.Click, btn_hasEnter_03.Click, btn_hasEnter_02.Click, btn_hasEnter_01.Click, btn_hasEnter_00.Click
         Dim bt As Button = CType(sender, Button)
-        ' Substring(14) keeps only the last digit of names like "btn_hasEnter_05", so only indices
-        ' 0 to 9 map to buttons; that digit is also the index into fileLst.
-        Dim flg As Short = Val(bt.Name.Substring(14))
+        Dim flg As Short = bt.Tag
         Dim tabNm As String = fileLst(flg).Substring(pathLn, fileLst(flg).Length - pathLn - 4)
         If "wfb".Equals(tabNm) Then
             Dim d As New Form3(wfblst)

@@ -100,16 +100,15 @@ Public Class MainForm
             ' A taxpayer ID already in config.ini means its line is replaced in place; otherwise
             ' the file content is appended as a new line.
             For Each c In nsrInfo
-                If c.Contains(ck_nsrsbh) Then
+                If c.Split(vbTab)(0) = ck_nsrsbh Then
                     sfka = True
                 End If
             Next
             If sfka Then
                 Dim val1 As String = My.Computer.FileSystem.ReadAllText(configFile)
 
-                ' Splits on the CR only, since the string converts to its first character; this
-                ' matches the vbCr joins used when writing, so each element is one taxpayer line.
-                Dim configVals() As String = val1.Split(vbCrLf)
+                ' Each element is one taxpayer line, whichever line ends the file has.
+                Dim configVals() As String = val1.Split(New String() {vbCrLf, vbCr, vbLf}, StringSplitOptions.None)
                 For Each c In configVals
                     Dim info = c.Split(vbTab)
                     If info(0) = ck_nsrsbh Then

@@ -107,6 +107,10 @@ Public Class OpenFile
         Info.FileName = name
         ' Shell execute opens the workbook in its associated application.
         Info.UseShellExecute = True
+        ' Off Windows the desktop's opener (xdg-open) starts the spreadsheet program.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
+            Info = New System.Diagnostics.ProcessStartInfo("xdg-open", """" & System.IO.Path.GetFullPath(name.Replace("\", "/")) & """") With {.UseShellExecute = False}
+        End If
         System.Diagnostics.Process.Start(Info)
     End Sub
 

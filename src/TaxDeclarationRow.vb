@@ -376,6 +376,7 @@ Public Class TaxDeclarationRow
                 End If
             Next
             IsOK = chk
+            If Not chk Then Exit For
         Next
         If Not IsOK Then
             MsgBox("请输入正确的减免性质代码！")

@@ -1,4 +1,3 @@
-Imports System.Threading
 Imports System.Windows.Forms
 
 Public Class CommonDataTests
@@ -42,22 +41,8 @@ Public Class CommonDataTests
         Assert.True(CommonData.validateSSSQ(#1/1/2015#, #1/31/2015#))
         Assert.Equal("2015-01-01", CommonData.SSSQ_Q)
         Assert.Equal("2015-01-31", CommonData.SSSQ_Z)
-        '错误时期弹出 MsgBox：在另一线程调用，由该线程的计时器关闭对话框
         Dim ok As Boolean = True
-        Dim t As New Thread(Sub()
-                                Dim tm As New System.Windows.Forms.Timer With {.Interval = 300}
-                                AddHandler tm.Tick, Sub()
-                                                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                                            If f.GetType().FullName.Contains("MessageBox") Then f.Close()
-                                                        Next
-                                                    End Sub
-                                tm.Start()
-                                ok = CommonData.validateSSSQ(#1/2/2015#, #1/31/2015#)
-                                tm.Dispose()
-                            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(20000), "MsgBox was not closed")
+        Assert.Equal({"所属时期填写不正确！"}, Ui.Run(Sub() ok = CommonData.validateSSSQ(#1/2/2015#, #1/31/2015#)))
         Assert.False(ok)
         Assert.Equal("2015-01-01", CommonData.SSSQ_Q)
     End Sub
