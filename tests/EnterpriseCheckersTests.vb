@@ -1,8 +1,6 @@
 Imports NPOI.SS.UserModel
 Imports NPOI.SS.Util
 
-' The checkers share QY_data.errmsg/cwbb, which each test resets: test classes must not run at once.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' QY_CWBB (importCWBB), QY_SDSA_MONTHQUARTER_2015 (importSDS_MONTHQUARTER_A) and QY_FCS (importFCS), each
