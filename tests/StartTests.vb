@@ -40,8 +40,8 @@ Public Class StartTests
     <Fact>
     Public Sub ReturnFileIsCopiedFoundAndDeleted()
         QY_data.filePath = Xls.TempDir()
-        Dim imp As New importYHS With {.filename = "SB_YHS"}
-        imp.filepath = QY_data.filePath & "\SB_YHS.xls"
+        Dim imp As New importFCS With {.filename = "SB_FCSCZFWNS"}
+        imp.filepath = QY_data.filePath & "\SB_FCSCZFWNS.xls"
         Assert.False(imp.isInput())
         imp.fileCopy()
         Assert.True(imp.isInput())
