@@ -77,14 +77,19 @@ Public Class NdsdsDataExporter
         TaxSummaryLoader.setData(cn, _currentCode, tableName.Item(_currentCode))
         _currentCode = "A101010"
         SbNdsdsCommon.setData(cn, _currentCode, tableName.Item(_currentCode))
+        IncomeCheckRules.checkData()
         _currentCode = "A101020"
         SbNdsdsCommon.setData(cn, _currentCode, tableName.Item(_currentCode))
+        ExpenseCheckRules.checkData()
         _currentCode = "A102010"
         SbNdsdsCommon.setData(cn, _currentCode, tableName.Item(_currentCode))
+        ProfitCheckRules.checkData()
         _currentCode = "A102020"
         SbNdsdsCommon.setData(cn, _currentCode, tableName.Item(_currentCode))
+        LossCheckRules.checkData()
         _currentCode = "A103000"
         SbNdsdsCommon.setData(cn, _currentCode, tableName.Item(_currentCode))
+        AdjustCheckRules.checkData()
         _currentCode = "A104000"
         SheetRowLoader.setData(cn, _currentCode, tableName.Item(_currentCode))
         _currentCode = "A105000"

@@ -144,7 +144,7 @@ Public Class QY_SDSB_2015
         y1 = Val(sht.Item("20")(1))
         z1 = Val(sht.Item("16")(1))
         ka = Val(sht.Item("17")(1))
-        ja = y1 - z1 - ka
+        ja = z1 - ka - y1
         If (Math.Abs(ja - Val(sht.Item("19")(1))) < 0.01) Or ((Val(sht.Item("16")(1)) - Val(sht.Item("17")(1)) - Val(sht.Item("19")(1))) < 0 And 0 = Val(sht.Item("11")(1))) Then
         Else
             QY_data.errmsg.add(shtName & ": 20行计算错误")
