@@ -7,6 +7,7 @@ Public Class Form1
 
         file_form.Filter = "*.xls|*.xls"
         file_form.FileName = "职工基础信息模版.xls"
+        file_form.InitialDirectory = Application.StartupPath & "\template\"
         If DialogResult.OK = file_form.ShowDialog Then
             txt_zgfile.Text = file_form.FileName
             checkExcel(txt_zgfile)
@@ -20,6 +21,7 @@ Public Class Form1
 
         file_form.Filter = "*.xls|*.xls"
         file_form.FileName = "职工收入明细模版.xls"
+        file_form.InitialDirectory = Application.StartupPath & "\template\"
         If DialogResult.OK = file_form.ShowDialog Then
             txt_srfile.Text = file_form.FileName
             checkExcel(txt_srfile)
@@ -32,6 +34,7 @@ Public Class Form1
 
         file_form.Filter = "*.xls|*.xls"
         file_form.FileName = "扣缴个人所得税报告表模板.xls"
+        file_form.InitialDirectory = Application.StartupPath & "\template\"
         If DialogResult.OK = file_form.ShowDialog Then
             txt_kjfile.Text = file_form.FileName
             checkExcel(txt_kjfile)
@@ -114,6 +117,7 @@ Public Class Form1
 
             End If
         Catch ex As Exception
+            StopShowMessage()
             ' The message appears only when QY_data.hasOpen is False.
             If QY_data.hasOpen = False Then
                 MsgBox("程序异常终止，请重新启动")

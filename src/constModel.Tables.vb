@@ -5,6 +5,7 @@ Partial Public Class constModel
         '个税：取自 gsConstModel
         TaxCollectionTypes = fill(New Collection, gs._htFwjZzlx, gs._htWjZzlx)
         _htGj = fill(New Collection, gs._htGj)
+        add(_htGj, "中华人民共和国", "156")    'LoadReports 的提示要求填此名称
         Remarks = fill(New Collection, gs._htBz)
         Summaries = fill(New Collection, gs._htFwjZy, gs._htWjZy)
         Positions = fill(New Collection, gs._htFwjZw, gs._htWjZw)
