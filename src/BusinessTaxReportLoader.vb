@@ -53,7 +53,7 @@ Public Class BusinessTaxReportLoader
 
         TaxableItemNames.Add("0701", "代理业")
         TaxableItemNames.Add("0704", "旅游业")
-        TaxableItemNames.Add("0708", "广告业")
+        TaxableItemNames.Add("0709", "广告业")
 
         '应税项目
         BusinessTaxCodes.Add("0101", "0101 铁路运输客运")
@@ -215,7 +215,7 @@ Public Class BusinessTaxReportLoader
         Dim key As String          ' 小计
         ' DBNull.ToString gives "", so a blank first cell does not stop the loop. Only a literal
         ' 结束 or the end of the data does.
-        While (Not (oRst.EOF() Or "结束".Equals(oRst.Fields(0).Value.ToString())))
+        While (Not (oRst.EOF() OrElse "结束".Equals(oRst.Fields(0).Value.ToString())))
             ' Rows before 8 are headings and are never read.
             If (i >= 8) Then
                 rlt = New ArrayList
@@ -366,7 +366,7 @@ Public Class BusinessTaxReportLoader
                 ' The first data row gets key "1". Skipped rows leave gaps in the numbering, but
                 ' keys stay unique.
                 ii = i - 2
-                ar = New String() {ii, checkZSPM(oRst.Fields(f_i + 1).Value, i), checkJCXM(oRst.Fields(f_i + 2).Value.ToString(), i), changeStr(oRst.Fields(f_i + 3).Value)}
+                ar = New String() {ii, checkZSPM(oRst.Fields(f_i + 1).Value.ToString(), i), checkJCXM(oRst.Fields(f_i + 2).Value.ToString(), i), changeStr(oRst.Fields(f_i + 3).Value)}
                 rlt.Add(ar, ii)
             End If
             i = i + 1

@@ -136,16 +136,16 @@ Public Class QY_TDSYS
         Dim cct As Collection
         shtName = "城镇土地使用税税源明细"
         Dim rs As ADODB.Recordset = QY_common.getSheetData(cn, shtName)
-        Dim index As Integer = 0
+        Dim index As Integer = 2
         Dim xh As String
         Dim al As ArrayList
         cct = New Collection
         Dim tdxz As String
         While Not (rs.EOF OrElse "结束" = rs.Fields(0).Value.ToString)
-            ' Data starts at index 2, so xh is index - 1 (index 2 gives xh 1).
-            If index >= 2 And Not IsDBNull(rs.Fields(1).Value) Then
+            ' index is the sheet row. Data starts at row 4, so xh is index - 3 (row 4 gives xh 1).
+            If index >= 4 And Not IsDBNull(rs.Fields(1).Value) Then
                 al = New ArrayList
-                xh = index - 1               '序号栏
+                xh = index - 3               '序号栏
                 al.Add(xh)
                 If "" = rs.Fields(1).Value.ToString Then
                     Exit While
@@ -213,8 +213,8 @@ Public Class QY_TDSYS
                     End If
                 Next
                 ' Column 7 must equal column 8 plus column 9, within 0.01.
-                equalRlt(Val(al.Item(7)), Val(al.Item(8)) + Val(al.Item(9)), index - 1, 7)
-                equalRlt(Val(al.Item(15)), Val(al.Item(14)) * Val(al.Item(13)) / 12 * Val(al.Item(19)), index - 1, 15)
+                equalRlt(Val(al.Item(7)), Val(al.Item(8)) + Val(al.Item(9)), index - 3, 7)
+                equalRlt(Val(al.Item(15)), Val(al.Item(14)) * Val(al.Item(13)) / 12 * Val(al.Item(19)), index - 3, 15)
                 ' A positive amount in column 18 requires a relief code in column 16.
                 If Val(al.Item(18)) > 0 Then
                     If "" = al.Item(16) Then
