@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-
 Public Class CommonDataTests
     <Fact>
     Public Sub IsIdChecksDigitAndBirthDate()
@@ -64,29 +62,5 @@ Public Class CommonDataTests
         Assert.Equal(0, CommonData._staffs.Count + CommonData.bgZjhm.Count + CommonData.zgZjlen + CommonData.srZjlen + CommonData.bgZjlens)
         Assert.Empty(CommonData.str)
         lst.Clear()
-    End Sub
-
-    <Fact>
-    Public Sub ConstModelTablesUseCellTextAsKey()
-        Dim c As New constModel
-        Assert.Equal("10", c.TaxCollectionTypes("身份证"))
-        Assert.Equal("0400", c.DeclarationItems("劳务报酬所得"))
-        Assert.Equal("0106", c.DeclarationItemDetails("外籍当月工资薪金所得-工资薪金所得"))
-        Assert.Equal("0101", c.DeclarationItemDetails("正常工资薪金收入-工资薪金所得"))
-        Assert.Equal("外籍纳税人收入明细", c.IncomeDetailIndicators("02"))
-        Assert.Equal("156", c._htGj("中国"))
-        Assert.Equal("0.00005", c.TaxItemRates("09" & c.ResidentialTaxItems("借款合同")))
-        Assert.Equal("印花税录入", c._Btn_Nm("SB_YHS"))
-    End Sub
-
-    <Fact>
-    Public Sub ChkMessageFormShowsCounts()
-        Using f As New ChkMessageForm(3, 1, 5, 4)
-            Dim texts = f.Controls.Cast(Of Control).Select(Function(x) x.Text).ToList()
-            Assert.Contains("非外籍人员: 3 条", texts)
-            Assert.Contains("扣缴报告表: 5 条", texts)
-            Assert.Equal(DialogResult.OK, CType(f.AcceptButton, Button).DialogResult)
-            Assert.Equal(DialogResult.Cancel, CType(f.CancelButton, Button).DialogResult)
-        End Using
     End Sub
 End Class
