@@ -70,7 +70,7 @@ Public Class AnnualBonusRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _QNYCXJJ = value
             setSysljs()
         End Set
@@ -83,7 +83,7 @@ Public Class AnnualBonusRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _DYZCGZ = value
         End Set
     End Property
@@ -99,7 +99,7 @@ Public Class AnnualBonusRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _KCBZ = value
         End Set
     End Property
@@ -111,7 +111,7 @@ Public Class AnnualBonusRecord
             If "".Equals(CommonData.chkNegNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _GZYKCBZCE = value
         End Set
     End Property
@@ -123,7 +123,7 @@ Public Class AnnualBonusRecord
             If "".Equals(CommonData.chkNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _QDSLJS = value
         End Set
     End Property
@@ -135,7 +135,7 @@ Public Class AnnualBonusRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YNSSDE = value
         End Set
     End Property
@@ -147,7 +147,7 @@ Public Class AnnualBonusRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SL = value
         End Set
     End Property
@@ -159,7 +159,7 @@ Public Class AnnualBonusRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SSKCS = value
         End Set
     End Property
@@ -171,7 +171,7 @@ Public Class AnnualBonusRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YKJSE = value
         End Set
     End Property
@@ -186,7 +186,7 @@ Public Class AnnualBonusRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _PZJMSE = value
             setSjkjse()
         End Set
@@ -199,7 +199,7 @@ Public Class AnnualBonusRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SJKJSE = value
         End Set
     End Property
@@ -335,7 +335,7 @@ Public Class AnnualBonusRecord
             End If
             CommonData.errMsg.Add("【" + tabNm + "模板第[" + pId + "]行，证照号码为" + _ZJHM + "，姓名为" + _XM + "的人员在员工信息表中不存在】")
             CommonData.hasErr = True
-            tRet = False
+            Return False
         End If
         Dim tGrzl As Object, tSrMx As Collection
         tGrzl = CommonData._staffs(tSfzhm2)

@@ -90,7 +90,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _QTZGNJZE = value
             setGryjnGrsdsNjfte()
         End Set
@@ -104,7 +104,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _DWJNNJ = value
             ' The total must be refreshed before the share and excess chain runs, because that
             ' chain reads this employer amount.
@@ -121,7 +121,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _GRJFNJ = value
             setSrhj()
             setGrjfnjsde()
@@ -140,7 +140,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _JFNJHJ = value
         End Set
     End Property
@@ -153,7 +153,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _DWSNDGZJS = value
             setDwAgdJfNjze()
         End Set
@@ -168,7 +168,7 @@ Public Class AnnuityIncomeRecord
                 Exit Property
             End If
             ' Rates keep up to seven decimals, while amounts are rounded to two.
-            value = Format(value, "0.0######")
+            value = Format(Val(value), "0.0######")
             _GDJFBL = value
             setDwAgdJfNjze()
         End Set
@@ -182,7 +182,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _ABZJFNJZE = value
         End Set
     End Property
@@ -195,7 +195,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _GRNJFTJE = value
         End Set
     End Property
@@ -208,7 +208,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SNDBRGZJS = value
             setGrjfnjBze()
         End Set
@@ -222,7 +222,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SNDBDQGZ = value
             setGrjfnjBze()
         End Set
@@ -236,7 +236,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.0######")
+            value = Format(Val(value), "0.0######")
             _GDJFNJBL = value
             setGrjfnjBze()
         End Set
@@ -250,7 +250,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _GDJFNJBZE = value
         End Set
     End Property
@@ -263,7 +263,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _JFNJYNSSDE = value
         End Set
     End Property
@@ -276,7 +276,7 @@ Public Class AnnuityIncomeRecord
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _CBZNJSR = value
         End Set
     End Property

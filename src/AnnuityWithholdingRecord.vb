@@ -124,7 +124,7 @@ Public Class AnnuityWithholdingRecord
             If "".Equals(commonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             ' An unchanged value returns early, so the rate is not recomputed.
             If Val(value) = Val(_ZFJE) Then
                 Return
@@ -149,7 +149,7 @@ Public Class AnnuityWithholdingRecord
             If "".Equals(commonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             If Val(_GRZHYE) = Val(value) Then
                 Return
             End If
@@ -172,7 +172,7 @@ Public Class AnnuityWithholdingRecord
             If "".Equals(commonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             If Val(_WSNJJE) = Val(value) Then
                 Return
             End If
@@ -208,7 +208,7 @@ Public Class AnnuityWithholdingRecord
         ' payment (yf = 3), 3000.00 taxable is looked up as 1000.00.
         _SL = commonData.getTaxRat(Format((Val(_YNSSDE) / yf), "0.00"))
         _SSKCS = commonData.getSSKCS(Format(Val(_YNSSDE) / yf, "0.00"))
-
+        Call setYnssde()
     End Sub
 
     Property YNSSDE() As String
@@ -221,7 +221,7 @@ Public Class AnnuityWithholdingRecord
             If "".Equals(commonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             ' Stored directly, without recomputing the rate or quick deduction.
             _YNSSDE = value
         End Set
@@ -238,7 +238,7 @@ Public Class AnnuityWithholdingRecord
             If "".Equals(commonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             If Val(value) = Val(_SL) Then
                 Return
             End If
@@ -257,7 +257,7 @@ Public Class AnnuityWithholdingRecord
             If "".Equals(commonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             If Val(value) = Val(_SSKCS) Then
                 Return
             End If
@@ -277,28 +277,28 @@ Public Class AnnuityWithholdingRecord
             If "".Equals(commonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             If Val(value) = Val(_YNSE) Then
                 Return
             End If
             _YNSE = value
-            Call setYnssde()
+            Call setSjkjse()
         End Set
 
     End Property
 
     Private Sub setYnssde()
-        Dim Ynsse = (Val(YNSE) / yf * _SL - _SSKCS) * yf
+        Dim Ynsse = (Val(_YNSSDE) / yf * _SL - _SSKCS) * yf
         If Ynsse <= 0 Then
             Ynsse = 0
         End If
 
-        _YNSSDE = Format(Ynsse, "0.00")
+        _YNSE = Format(Ynsse, "0.00")
         Call setSjkjse()
     End Sub
 
     Private Sub setSjkjse()
-        _SJKJSE = _YNSSDE
+        _SJKJSE = _YNSE
     End Sub
 
     Property ActualTaxableAmount() As String
@@ -311,7 +311,7 @@ Public Class AnnuityWithholdingRecord
             If "".Equals(commonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             If Val(value) = Val(_SJKJSE) Then
                 Return
             End If

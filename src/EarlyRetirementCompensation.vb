@@ -327,7 +327,7 @@ Public Class EarlyRetirementCompensation
 
             CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM & "，姓名为" & _XM & "的人员在员工信息表中不存在】")
             CommonData.hasErr = True
-            rslt = False
+            Return False
         End If
 
         tState = CommonData._staffs(tmpStr2)
@@ -406,7 +406,7 @@ Public Class EarlyRetirementCompensation
         Else
             psf.Add(income, "income")
         End If
-        income.Remove("0104") '可能已经保存过
+        If income.Contains("0104") Then income.Remove("0104") '可能已经保存过
         ' One income entry per person under "0104"; saving again replaces it.
         income.Add(value, "0104")
     End Sub

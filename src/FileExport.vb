@@ -19,6 +19,7 @@ Public Class FileExport
     End Function
 
     Public Shared Function saveGsInfo(ByVal path As String)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(path))
         Dim fs As IO.FileStream = IO.File.Create(path)
         Dim sw As IO.StreamWriter = New IO.StreamWriter(fs)
 

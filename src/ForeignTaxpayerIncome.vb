@@ -555,7 +555,7 @@ Public Class ForeignTaxpayerIncome
             Return
         End If
         Dim t = _XM & _ZJLX & _ZJHM
-        If _staffs.Contains(t) Then
+        If Not _statffWs.Contains(t) Then
             MsgBox("人员在员工基础信息表中不存在,请确认!")
             Return
         End If
@@ -628,6 +628,8 @@ Public Class ForeignTaxpayerIncome
     ''' inserted.
     ''' </summary>
     Public Sub saveInfo()
+        '空行跳过，同 checkData（空行没有明细代码作键）
+        If "".Equals(_XM) And "".Equals(_ZJHM) Or _XM Is Nothing And _ZJHM Is Nothing Then Return
         Dim tC As New VB.Collection
         tC.Add(_XM)
         tC.Add(_ZJLX)
@@ -693,17 +695,17 @@ Public Class ForeignTaxpayerIncome
             cC.Add([tO], "income")
         End If
 
-        ' Removing first lets a repeated save replace the person's "0102" entry instead of raising
-        ' a duplicate-key error.
-        If [tO].Contains("0102") Then
-            [tO].Remove("0102")
+        ' Removing first lets a repeated save replace the person's entry for this detail code
+        ' instead of raising a duplicate-key error.
+        If [tO].Contains(_SDMX) Then
+            [tO].Remove(_SDMX)
         End If
-        [tO].Add(tC, "0102")
+        [tO].Add(tC, _SDMX)
     End Sub
 
     ''' <summary>
-    ''' Appends one report line for the tax period pSssqq to pSssqz. bC(7) is read by position, so
-    ''' the person's basicInfo needs at least seven items.
+    ''' Appends one report line for the tax period pSssqq to pSssqz. bC(6) is the person's 国籍
+    ''' code in basicInfo.
     ''' </summary>
     Public Sub saveReportsInfo(ByVal pSssqq As String, ByVal pSssqz As String)
         Dim cc As New VB.Collection
@@ -711,7 +713,7 @@ Public Class ForeignTaxpayerIncome
         If _statffWs.Contains(key) Then
             cc = _statffWs(key)
         End If
-        Dim bC As New VB.Collection
+        Dim bC As New ArrayList(New String(45) {})
         If cc.Contains("basicInfo") Then
             bC = cc("basicInfo")
         End If
@@ -719,7 +721,7 @@ Public Class ForeignTaxpayerIncome
         tC.Add(_XM)
         tC.Add(_ZJLX)
         tC.Add(_ZJHM)
-        tC.Add(bC(7))
+        tC.Add(bC(6))
         tC.Add(_SDXM)
         tC.Add(_SDMX)
         tC.Add(pSssqq)

@@ -137,9 +137,9 @@ Public Class GsInputForm
 
         strMgs.Clear()
         For j As Integer = 0 To CommonData.fwjNtbcLst.Count - 1
-            CommonData.wjryLst.Item(j).checkData(j, strMgs)
+            CommonData.fwjNtbcLst.Item(j).checkData(j, strMgs)
             CommonData.fwjNtbcLst.Item(j).saveInfo()
-            CommonData.fwjFgzLst.Item(j).saveReportsInfo(sssq_q, sssq_z)
+            CommonData.fwjNtbcLst.Item(j).saveReportsInfo(sssq_q, sssq_z)
         Next
 
         strMgs.Clear()

@@ -12,8 +12,7 @@ Public Class GsLsxxForm
     End Sub
 
     Private Sub btn_brw2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_brw2.Click
-        ' This path does not depend on the chosen month.
-        Dim strFileName As Object = Application.StartupPath() & "\data\" & "gsmx_" & QY_data.nsrsbh & ".data"
+        Dim strFileName As Object = Application.StartupPath() & "\data\" & QY_data.nsrsbh & "_" & __sssq.Value.ToString("yyyyMM") & "\gs_" & QY_data.nsrsbh & "_" & __sssq.Value.ToString("yyyyMM") & ".data"
         If File.Exists(strFileName) Then
             CommonData.readGsTmpFile(strFileName)
         End If

@@ -629,10 +629,7 @@ Public Class GsWjryInfo
     ''' </summary>
     Public Function checkData(ByVal pId As String, ByRef pWjzzhm As Collection)
         '空行，直接跳过
-        If ("".Equals(_ZWM) And "".Equals(_YWM) And "".Equals(_ZJHM)) Then
-            ' A row is skipped as blank only when all three fields are exactly "". A record built
-            ' from an empty or Nothing line holds Nothing in every field, so it fails this test
-            ' and goes on to the required-column checks.
+        If ("".Equals(_ZWM) And "".Equals(_YWM) And "".Equals(_ZJHM)) Or (_ZWM Is Nothing And _YWM Is Nothing And _ZJHM Is Nothing) Then
             Return True
 
         End If
@@ -801,7 +798,8 @@ Public Class GsWjryInfo
 
     '个格基本信息保存到共通的参数变量中（外资人员信息的基本信息）
     Public Sub saveInfo()
-
+        '空行跳过，同 checkData
+        If ("".Equals(_ZWM) And "".Equals(_YWM) And "".Equals(_ZJHM)) Or (_ZWM Is Nothing And _YWM Is Nothing And _ZJHM Is Nothing) Then Exit Sub
 
         ’保存外籍人员信息基本信息
         Dim returnWjryinfo As Collection

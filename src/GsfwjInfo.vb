@@ -367,6 +367,8 @@ Public Class GsfwjInfo
     ''' Stores the row under name+type+number in _staffs.
     ''' </summary>
     Public Sub saveInfo()
+        '空行跳过，同 checkData
+        If ("".Equals(_XM) And "".Equals(_SFZHM)) Or (_XM Is Nothing And _SFZHM Is Nothing) Then Exit Sub
         Dim basicInfo As New ArrayList
         basicInfo.Add(_XH)
         basicInfo.Add(_XM)

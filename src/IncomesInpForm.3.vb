@@ -107,9 +107,10 @@ Partial Public Class IncomesInpForm
             If sender.Rows(e.RowIndex).IsNewRow Then
                 Return
             End If
-            ' sender is typed as Object, so Rows is resolved late bound. This one handler
-            ' therefore serves every grid it is attached to.
-            sender.Rows.Remove(sender.Rows(e.RowIndex))
+            ' sender is typed as Object, so DataSource is resolved late bound. This one handler
+            ' therefore serves every grid it is attached to. Removing from the bound list removes
+            ' the row on .NET and on Mono alike.
+            sender.DataSource.RemoveAt(e.RowIndex)
         End If
     End Sub
 
@@ -278,7 +279,7 @@ Partial Public Class IncomesInpForm
             abcd.setAllValue(fwjGpqqLst(i))
             FwjGpqqTempList.Add(abcd)
         Next
-        Me.dgv_fwj_gpqq.DataSource = fwjGpqqLst
+        Me.dgv_fwj_gpqq.DataSource = FwjGpqqTempList
         Dim cbb_zlx9 As DataGridViewComboBoxColumn = CType(Me.dgv_fwj_gpqq.Columns(1), DataGridViewComboBoxColumn)
         cbb_zlx9.DataSource = gsc._htFwjZzlx
         cbb_zlx9.ValueMember = "VAL"
@@ -290,7 +291,7 @@ Partial Public Class IncomesInpForm
             abcd.setAllValue(fwjFgzLst(i))
             fwjFgzLst_tmp.Add(abcd)
         Next
-        Me.dgv_fwj_fgz.DataSource = fwjFgzLst
+        Me.dgv_fwj_fgz.DataSource = fwjFgzLst_tmp
         Dim cbb_zlx11 As DataGridViewComboBoxColumn = CType(Me.dgv_fwj_fgz.Columns(1), DataGridViewComboBoxColumn)
         cbb_zlx11.DataSource = gsc._htFwjZzlx
         cbb_zlx11.ValueMember = "VAL"
@@ -300,6 +301,11 @@ Partial Public Class IncomesInpForm
         cbb_sdxm2.DataSource = gsc._htFwjSDXM
         cbb_sdxm2.ValueMember = "VAL"
         cbb_sdxm2.DisplayMember = "DISP"
+
+        For Each g As DataGridView In {dgv_fwj_zcgz, dgv_wj_srmx, dgv_fwj_tzbf, dgv_fwj_ntbc, dgv_fwj_jcht, dgv_fwj_tshy, dgv_fwj_qnjj, dgv_fwj_zfnj, dgv_fwj_jfnj, dgv_fwj_dbgry, dgv_fwj_gpqq, dgv_fwj_fgz}
+            AddHandler g.CellEndEdit, AddressOf cmb_CellEndEdit
+            AddHandler g.CellFormatting, AddressOf cmb_CellFormatting
+        Next
 
         ' In read-only mode no delete column or click handler is added, so the grids keep only
         ' their data columns.

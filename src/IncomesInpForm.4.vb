@@ -321,20 +321,21 @@ Partial Public Class IncomesInpForm
     End Sub
     'tab页面大小改变时自动调整
     Private Sub IncomesInpForm_SizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.SizeChanged
-        ' Every grid keeps a fixed 110-pixel margin below the form height, so a 600-pixel form
-        ' gives 490-pixel grids. A new grid must be added here to follow resizing.
-        Me.dgv_fwj_zcgz.Height = Me.Height - 110
-        Me.dgv_wj_srmx.Height = Me.Height - 110
-        Me.dgv_fwj_tzbf.Height = Me.Height - 110
-        Me.dgv_fwj_ntbc.Height = Me.Height - 110
-        Me.dgv_fwj_jcht.Height = Me.Height - 110
-        Me.dgv_fwj_tshy.Height = Me.Height - 110
-        Me.dgv_fwj_qnjj.Height = Me.Height - 110
-        Me.dgv_fwj_zfnj.Height = Me.Height - 110
-        Me.dgv_fwj_jfnj.Height = Me.Height - 110
-        Me.dgv_fwj_dbgry.Height = Me.Height - 110
-        Me.dgv_fwj_gpqq.Height = Me.Height - 110
-        Me.dgv_fwj_fgz.Height = Me.Height - 110
+        ' Every grid keeps a fixed 110-pixel margin below the client area, where the save button
+        ' sits, so a 600-pixel client area gives 490-pixel grids. A new grid must be added here to
+        ' follow resizing.
+        Me.dgv_fwj_zcgz.Height = Me.ClientSize.Height - 110
+        Me.dgv_wj_srmx.Height = Me.ClientSize.Height - 110
+        Me.dgv_fwj_tzbf.Height = Me.ClientSize.Height - 110
+        Me.dgv_fwj_ntbc.Height = Me.ClientSize.Height - 110
+        Me.dgv_fwj_jcht.Height = Me.ClientSize.Height - 110
+        Me.dgv_fwj_tshy.Height = Me.ClientSize.Height - 110
+        Me.dgv_fwj_qnjj.Height = Me.ClientSize.Height - 110
+        Me.dgv_fwj_zfnj.Height = Me.ClientSize.Height - 110
+        Me.dgv_fwj_jfnj.Height = Me.ClientSize.Height - 110
+        Me.dgv_fwj_dbgry.Height = Me.ClientSize.Height - 110
+        Me.dgv_fwj_gpqq.Height = Me.ClientSize.Height - 110
+        Me.dgv_fwj_fgz.Height = Me.ClientSize.Height - 110
     End Sub
     '**
     '外资收入明细下拉选择
@@ -343,7 +344,7 @@ Partial Public Class IncomesInpForm
         ' And evaluates both operands, so the right side must not touch members of CurrentCell.
         ' The value is read from CurrentCell rather than from e, so the guard needs a current
         ' cell.
-        If e.ColumnIndex = 10 And Not Me.dgv_wj_srmx.CurrentCell Is Nothing Then
+        If dgv_wj_srmx.Columns(e.ColumnIndex).Name = "wj_sdxm" And Not Me.dgv_wj_srmx.CurrentCell Is Nothing Then
             Dim disp = Me.dgv_wj_srmx.CurrentCell.Value()
 
             Dim jcMxConst As gsConstModel = gsConstModel.getGsConst()
@@ -356,6 +357,8 @@ Partial Public Class IncomesInpForm
             ' The cell stores the item's DISP property and shows its VAL text.
             zbCmbcolumn.ValueMember = "DISP"
             zbCmbcolumn.DisplayMember = "VAL"
+            ' Mono's column setters reach only new rows, so the edited row's cell gets the list too.
+            With CType(dgv_wj_srmx("wj_sdmx", e.RowIndex), DataGridViewComboBoxCell) : .DataSource = l : .ValueMember = "DISP" : .DisplayMember = "VAL" : End With
             ' Records the row whose income item was chosen, for use outside this handler.
             wjSelectRow = e.RowIndex
         End If
@@ -375,9 +378,30 @@ Partial Public Class IncomesInpForm
             mcmbcolumn.DataSource = l
             mcmbcolumn.ValueMember = "DISP"
             mcmbcolumn.DisplayMember = "VAL"
+            With CType(dgv_fwj_fgz("fgz_xmmx", e.RowIndex), DataGridViewComboBoxCell) : .DataSource = l : .ValueMember = "DISP" : .DisplayMember = "VAL" : End With
         End If
         ' This runs on every value change in dgv_fwj_fgz, in any column, and repaints dgv_wj_srmx.
         Me.dgv_wj_srmx.Refresh()
+    End Sub
+
+    '**
+    '下拉列：Mono 的 DataGridViewComboBoxCell 不按 ValueMember/DisplayMember 换算，选中后存的是显示文字，显示的是存的值。
+    '编辑结束时把文字换成代码，显示时把代码换成文字；.NET 已换算好，两处都不会匹配
+    '**
+    Friend Shared Sub cmb_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        Dim g As DataGridView = sender
+        Dim col As DataGridViewComboBoxColumn = TryCast(g.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If col Is Nothing OrElse col.DataSource Is Nothing Then Return
+        For Each it In col.DataSource
+            If Equals(CallByName(it, col.DisplayMember, CallType.Get), g(e.ColumnIndex, e.RowIndex).Value) Then g(e.ColumnIndex, e.RowIndex).Value = CallByName(it, col.ValueMember, CallType.Get) : Return
+        Next
+    End Sub
+    Friend Shared Sub cmb_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
+        Dim col As DataGridViewComboBoxColumn = TryCast(CType(sender, DataGridView).Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If col Is Nothing OrElse col.DataSource Is Nothing Then Return
+        For Each it In col.DataSource
+            If Equals(CallByName(it, col.ValueMember, CallType.Get), e.Value) Then e.Value = CallByName(it, col.DisplayMember, CallType.Get) : e.FormattingApplied = True : Return
+        Next
     End Sub
 
 End Class

@@ -703,7 +703,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_xm
         '
-        Me.zcgz_xm.DataPropertyName = "XM"
+        Me.zcgz_xm.DataPropertyName = "PersonName"
         Me.zcgz_xm.HeaderText = "姓名"
         Me.zcgz_xm.MaxInputLength = 40
         Me.zcgz_xm.Name = "zcgz_xm"
@@ -711,14 +711,14 @@ Partial Class IncomesInpForm
         '
         'zcgz_zjlx
         '
-        Me.zcgz_zjlx.DataPropertyName = "ZJLX"
+        Me.zcgz_zjlx.DataPropertyName = "IdType"
         Me.zcgz_zjlx.HeaderText = "证件类型"
         Me.zcgz_zjlx.Name = "zcgz_zjlx"
         Me.zcgz_zjlx.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'zcgz_zjhm
         '
-        Me.zcgz_zjhm.DataPropertyName = "ZJHM"
+        Me.zcgz_zjhm.DataPropertyName = "IdNumber"
         Me.zcgz_zjhm.HeaderText = "证件号码"
         Me.zcgz_zjhm.MaxInputLength = 100
         Me.zcgz_zjhm.Name = "zcgz_zjhm"
@@ -726,7 +726,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_yfgz
         '
-        Me.zcgz_yfgz.DataPropertyName = "YFGZ"
+        Me.zcgz_yfgz.DataPropertyName = "PayableSalary"
         Me.zcgz_yfgz.HeaderText = "工资表内应发"
         Me.zcgz_yfgz.MaxInputLength = 19
         Me.zcgz_yfgz.Name = "zcgz_yfgz"
@@ -734,7 +734,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_fqnycxjj
         '
-        Me.zcgz_fqnycxjj.DataPropertyName = "FQNYCXJJ"
+        Me.zcgz_fqnycxjj.DataPropertyName = "OccupationalAnnuity"
         Me.zcgz_fqnycxjj.HeaderText = "非全年一次性奖金"
         Me.zcgz_fqnycxjj.MaxInputLength = 19
         Me.zcgz_fqnycxjj.Name = "zcgz_fqnycxjj"
@@ -742,7 +742,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_ysjtbt
         '
-        Me.zcgz_ysjtbt.DataPropertyName = "YSJTBT"
+        Me.zcgz_ysjtbt.DataPropertyName = "TransportAllowance"
         Me.zcgz_ysjtbt.HeaderText = "工资表外应税津贴补贴"
         Me.zcgz_ysjtbt.MaxInputLength = 19
         Me.zcgz_ysjtbt.Name = "zcgz_ysjtbt"
@@ -750,7 +750,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_zq
         '
-        Me.zcgz_zq.DataPropertyName = "ZQ"
+        Me.zcgz_zq.DataPropertyName = "BondIncome"
         Me.zcgz_zq.HeaderText = "实物、有价证券"
         Me.zcgz_zq.MaxInputLength = 19
         Me.zcgz_zq.Name = "zcgz_zq"
@@ -758,7 +758,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_sybx
         '
-        Me.zcgz_sybx.DataPropertyName = "SYBX"
+        Me.zcgz_sybx.DataPropertyName = "UnemploymentInsurance"
         Me.zcgz_sybx.HeaderText = "商业保险"
         Me.zcgz_sybx.MaxInputLength = 19
         Me.zcgz_sybx.Name = "zcgz_sybx"
@@ -766,7 +766,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_sxyj
         '
-        Me.zcgz_sxyj.DataPropertyName = "SXYJ"
+        Me.zcgz_sxyj.DataPropertyName = "SalesCommission"
         Me.zcgz_sxyj.HeaderText = "单位为个人缴付的四险一金"
         Me.zcgz_sxyj.MaxInputLength = 19
         Me.zcgz_sxyj.Name = "zcgz_sxyj"
@@ -774,7 +774,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_cbznjsr
         '
-        Me.zcgz_cbznjsr.DataPropertyName = "CBZNJSR"
+        Me.zcgz_cbznjsr.DataPropertyName = "BusinessTravelAllowance"
         Me.zcgz_cbznjsr.HeaderText = "超标准年金收入(缴费环节年金收入)"
         Me.zcgz_cbznjsr.MaxInputLength = 19
         Me.zcgz_cbznjsr.Name = "zcgz_cbznjsr"
@@ -782,7 +782,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_qtsr
         '
-        Me.zcgz_qtsr.DataPropertyName = "QTSR"
+        Me.zcgz_qtsr.DataPropertyName = "OtherIncome"
         Me.zcgz_qtsr.HeaderText = "其他收入"
         Me.zcgz_qtsr.MaxInputLength = 19
         Me.zcgz_qtsr.Name = "zcgz_qtsr"
@@ -790,7 +790,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_zgylj
         '
-        Me.zcgz_zgylj.DataPropertyName = "ZGYLJ"
+        Me.zcgz_zgylj.DataPropertyName = "EmployeePensionFund"
         Me.zcgz_zgylj.HeaderText = "职工养老保险基金"
         Me.zcgz_zgylj.MaxInputLength = 19
         Me.zcgz_zgylj.Name = "zcgz_zgylj"
@@ -798,7 +798,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_ylbxj
         '
-        Me.zcgz_ylbxj.DataPropertyName = "YLBXJ"
+        Me.zcgz_ylbxj.DataPropertyName = "ExemptMedicalInsurance"
         Me.zcgz_ylbxj.HeaderText = "医疗保险基金"
         Me.zcgz_ylbxj.MaxInputLength = 19
         Me.zcgz_ylbxj.Name = "zcgz_ylbxj"
@@ -806,7 +806,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_sybxj
         '
-        Me.zcgz_sybxj.DataPropertyName = "SYBXJ"
+        Me.zcgz_sybxj.DataPropertyName = "ExemptUnemploymentInsurance"
         Me.zcgz_sybxj.HeaderText = "失业保险基金"
         Me.zcgz_sybxj.MaxInputLength = 19
         Me.zcgz_sybxj.Name = "zcgz_sybxj"
@@ -814,7 +814,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_gsbxj
         '
-        Me.zcgz_gsbxj.DataPropertyName = "GSBXJ"
+        Me.zcgz_gsbxj.DataPropertyName = "WorkInjuryInsuranceFund"
         Me.zcgz_gsbxj.HeaderText = "工伤保险基金"
         Me.zcgz_gsbxj.MaxInputLength = 19
         Me.zcgz_gsbxj.Name = "zcgz_gsbxj"
@@ -822,7 +822,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_zfgjj
         '
-        Me.zcgz_zfgjj.DataPropertyName = "ZFGJJ"
+        Me.zcgz_zfgjj.DataPropertyName = "HousingFundPersonal"
         Me.zcgz_zfgjj.HeaderText = "住房公积金"
         Me.zcgz_zfgjj.MaxInputLength = 19
         Me.zcgz_zfgjj.Name = "zcgz_zfgjj"
@@ -830,14 +830,14 @@ Partial Class IncomesInpForm
         '
         'zcgz_qtmssd
         '
-        Me.zcgz_qtmssd.DataPropertyName = "QTMSSD"
+        Me.zcgz_qtmssd.DataPropertyName = "OtherExemptIncome"
         Me.zcgz_qtmssd.HeaderText = "其他免税所得"
         Me.zcgz_qtmssd.MaxInputLength = 19
         Me.zcgz_qtmssd.Name = "zcgz_qtmssd"
         '
         'zcgz_txfbt
         '
-        Me.zcgz_txfbt.DataPropertyName = "TXFBT"
+        Me.zcgz_txfbt.DataPropertyName = "EarlyRetirementAllowance"
         Me.zcgz_txfbt.HeaderText = "通讯费补贴"
         Me.zcgz_txfbt.MaxInputLength = 19
         Me.zcgz_txfbt.Name = "zcgz_txfbt"
@@ -845,7 +845,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_dsznbt
         '
-        Me.zcgz_dsznbt.DataPropertyName = "DSZNBT"
+        Me.zcgz_dsznbt.DataPropertyName = "OnlyChildAllowance"
         Me.zcgz_dsznbt.HeaderText = "独生子女补贴"
         Me.zcgz_dsznbt.MaxInputLength = 19
         Me.zcgz_dsznbt.Name = "zcgz_dsznbt"
@@ -853,7 +853,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_cgbz
         '
-        Me.zcgz_cgbz.DataPropertyName = "CGBZ"
+        Me.zcgz_cgbz.DataPropertyName = "AchievementBonus"
         Me.zcgz_cgbz.HeaderText = "车改补助"
         Me.zcgz_cgbz.MaxInputLength = 19
         Me.zcgz_cgbz.Name = "zcgz_cgbz"
@@ -861,7 +861,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_qnf
         '
-        Me.zcgz_qnf.DataPropertyName = "QNF"
+        Me.zcgz_qnf.DataPropertyName = "AnnualBonus"
         Me.zcgz_qnf.HeaderText = "取暖费"
         Me.zcgz_qnf.MaxInputLength = 19
         Me.zcgz_qnf.Name = "zcgz_qnf"
@@ -869,7 +869,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_qtbzssd
         '
-        Me.zcgz_qtbzssd.DataPropertyName = "QTBZSSD"
+        Me.zcgz_qtbzssd.DataPropertyName = "OtherSubsidyExempt"
         Me.zcgz_qtbzssd.HeaderText = "其他不征税所得"
         Me.zcgz_qtbzssd.MaxInputLength = 19
         Me.zcgz_qtbzssd.Name = "zcgz_qtbzssd"
@@ -877,7 +877,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_gyjx
         '
-        Me.zcgz_gyjx.DataPropertyName = "GYJX"
+        Me.zcgz_gyjx.DataPropertyName = "SpecialDeduction"
         Me.zcgz_gyjx.HeaderText = "通过非赢利性机构/国家机关的公益性捐赠额"
         Me.zcgz_gyjx.MaxInputLength = 19
         Me.zcgz_gyjx.Name = "zcgz_gyjx"
@@ -885,7 +885,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_kcbz
         '
-        Me.zcgz_kcbz.DataPropertyName = "KCBZ"
+        Me.zcgz_kcbz.DataPropertyName = "DeductionStandard"
         Me.zcgz_kcbz.HeaderText = "工资薪金法定扣除标准"
         Me.zcgz_kcbz.MaxInputLength = 19
         Me.zcgz_kcbz.Name = "zcgz_kcbz"
@@ -903,7 +903,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_sl
         '
-        Me.zcgz_sl.DataPropertyName = "SL"
+        Me.zcgz_sl.DataPropertyName = "TaxRate"
         Me.zcgz_sl.HeaderText = "税率"
         Me.zcgz_sl.MaxInputLength = 19
         Me.zcgz_sl.Name = "zcgz_sl"
@@ -912,7 +912,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_sskcs
         '
-        Me.zcgz_sskcs.DataPropertyName = "SSKCS"
+        Me.zcgz_sskcs.DataPropertyName = "QuickDeduction"
         Me.zcgz_sskcs.HeaderText = "速算扣除数"
         Me.zcgz_sskcs.MaxInputLength = 19
         Me.zcgz_sskcs.Name = "zcgz_sskcs"
@@ -921,7 +921,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_ykjse
         '
-        Me.zcgz_ykjse.DataPropertyName = "YKJSE"
+        Me.zcgz_ykjse.DataPropertyName = "WithholdingAmount"
         Me.zcgz_ykjse.HeaderText = "应扣缴税额"
         Me.zcgz_ykjse.MaxInputLength = 19
         Me.zcgz_ykjse.Name = "zcgz_ykjse"
@@ -930,7 +930,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_pzjmse
         '
-        Me.zcgz_pzjmse.DataPropertyName = "PZJMSE"
+        Me.zcgz_pzjmse.DataPropertyName = "TaxExemptionAmount"
         Me.zcgz_pzjmse.HeaderText = "批准减免税额"
         Me.zcgz_pzjmse.MaxInputLength = 19
         Me.zcgz_pzjmse.Name = "zcgz_pzjmse"
@@ -938,7 +938,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_czyke
         '
-        Me.zcgz_czyke.DataPropertyName = "CZYKE"
+        Me.zcgz_czyke.DataPropertyName = "PriorWithheldAmount"
         Me.zcgz_czyke.HeaderText = "财政已扣额"
         Me.zcgz_czyke.MaxInputLength = 19
         Me.zcgz_czyke.Name = "zcgz_czyke"
@@ -946,7 +946,7 @@ Partial Class IncomesInpForm
         '
         'zcgz_sjkjse
         '
-        Me.zcgz_sjkjse.DataPropertyName = "SJKJSE"
+        Me.zcgz_sjkjse.DataPropertyName = "ActualWithholdingAmount"
         Me.zcgz_sjkjse.HeaderText = "实际扣缴税额"
         Me.zcgz_sjkjse.MaxInputLength = 19
         Me.zcgz_sjkjse.Name = "zcgz_sjkjse"
@@ -1028,7 +1028,7 @@ Partial Class IncomesInpForm
         '
         'BonusName
         '
-        Me.BonusName.DataPropertyName = "XM"
+        Me.BonusName.DataPropertyName = "PersonName"
         Me.BonusName.HeaderText = "姓名"
         Me.BonusName.MaxInputLength = 40
         Me.BonusName.Name = "ntbc_xm"
@@ -1036,7 +1036,7 @@ Partial Class IncomesInpForm
         '
         'BonusIdType
         '
-        Me.BonusIdType.DataPropertyName = "ZJLX"
+        Me.BonusIdType.DataPropertyName = "IdType"
         Me.BonusIdType.HeaderText = "证照类型"
         Me.BonusIdType.Name = "ntbc_zjlx"
         Me.BonusIdType.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -1044,7 +1044,7 @@ Partial Class IncomesInpForm
         '
         'BonusIdNumber
         '
-        Me.BonusIdNumber.DataPropertyName = "ZJHM"
+        Me.BonusIdNumber.DataPropertyName = "IdNumber"
         Me.BonusIdNumber.HeaderText = "证件号码"
         Me.BonusIdNumber.MaxInputLength = 100
         Me.BonusIdNumber.Name = "ntbc_zjhm"
@@ -1052,7 +1052,7 @@ Partial Class IncomesInpForm
         '
         'BonusExemption
         '
-        Me.BonusExemption.DataPropertyName = "YCXBCE"
+        Me.BonusExemption.DataPropertyName = "CompensationAmount"
         Me.BonusExemption.HeaderText = "内退一次性补偿额"
         Me.BonusExemption.MaxInputLength = 19
         Me.BonusExemption.Name = "ntbc_ycxbce"
@@ -1060,7 +1060,7 @@ Partial Class IncomesInpForm
         '
         'BonusAdvanceMethod
         '
-        Me.BonusAdvanceMethod.DataPropertyName = "TQTXYFS"
+        Me.BonusAdvanceMethod.DataPropertyName = "EarlyMonths"
         Me.BonusAdvanceMethod.HeaderText = "办理提前退休手续至法定退休年龄的实际月份数"
         Me.BonusAdvanceMethod.MaxInputLength = 19
         Me.BonusAdvanceMethod.Name = "ntbc_tqtxyfs"
@@ -1068,7 +1068,7 @@ Partial Class IncomesInpForm
         '
         'BonusDeduction
         '
-        Me.BonusDeduction.DataPropertyName = "KCBZ"
+        Me.BonusDeduction.DataPropertyName = "DeductionStandard"
         Me.BonusDeduction.HeaderText = "工资薪金法定扣除标准"
         Me.BonusDeduction.MaxInputLength = 19
         Me.BonusDeduction.Name = "ntbc_kcbz"
@@ -1077,7 +1077,7 @@ Partial Class IncomesInpForm
         '
         'BonusTaxBase
         '
-        Me.BonusTaxBase.DataPropertyName = "SYSLJS"
+        Me.BonusTaxBase.DataPropertyName = "TaxableIncome"
         Me.BonusTaxBase.HeaderText = "确定适用税率的基数"
         Me.BonusTaxBase.MaxInputLength = 19
         Me.BonusTaxBase.Name = "ntbc_sysljs"
@@ -1086,7 +1086,7 @@ Partial Class IncomesInpForm
         '
         'BonusTaxRate
         '
-        Me.BonusTaxRate.DataPropertyName = "SL"
+        Me.BonusTaxRate.DataPropertyName = "TaxRate"
         Me.BonusTaxRate.HeaderText = "税率"
         Me.BonusTaxRate.MaxInputLength = 19
         Me.BonusTaxRate.Name = "ntbc_sl"
@@ -1095,7 +1095,7 @@ Partial Class IncomesInpForm
         '
         'BonusQuickDeduction
         '
-        Me.BonusQuickDeduction.DataPropertyName = "SSKCS"
+        Me.BonusQuickDeduction.DataPropertyName = "QuickDeduction"
         Me.BonusQuickDeduction.HeaderText = "速算扣除数"
         Me.BonusQuickDeduction.MaxInputLength = 19
         Me.BonusQuickDeduction.Name = "ntbc_sskcs"
@@ -1104,7 +1104,7 @@ Partial Class IncomesInpForm
         '
         'BonusTaxPayable
         '
-        Me.BonusTaxPayable.DataPropertyName = "YKJSE"
+        Me.BonusTaxPayable.DataPropertyName = "PayableTax"
         Me.BonusTaxPayable.HeaderText = "应扣缴税额"
         Me.BonusTaxPayable.MaxInputLength = 19
         Me.BonusTaxPayable.Name = "ntbc_ykjse"
@@ -1113,7 +1113,7 @@ Partial Class IncomesInpForm
         '
         'BonusTaxReduction
         '
-        Me.BonusTaxReduction.DataPropertyName = "PZJMSE"
+        Me.BonusTaxReduction.DataPropertyName = "ApprovedReduction"
         Me.BonusTaxReduction.HeaderText = "批准减免税额"
         Me.BonusTaxReduction.MaxInputLength = 19
         Me.BonusTaxReduction.Name = "ntbc_pzjmse"
@@ -1121,7 +1121,7 @@ Partial Class IncomesInpForm
         '
         'BonusTaxWithheld
         '
-        Me.BonusTaxWithheld.DataPropertyName = "SJKJSE"
+        Me.BonusTaxWithheld.DataPropertyName = "ActualTax"
         Me.BonusTaxWithheld.HeaderText = "实际扣缴税额"
         Me.BonusTaxWithheld.MaxInputLength = 19
         Me.BonusTaxWithheld.Name = "ntbc_sjkjse"
@@ -1130,7 +1130,7 @@ Partial Class IncomesInpForm
         '
         'WagesName
         '
-        Me.WagesName.DataPropertyName = "XM"
+        Me.WagesName.DataPropertyName = "PersonName"
         Me.WagesName.HeaderText = "姓名"
         Me.WagesName.MaxInputLength = 40
         Me.WagesName.Name = "jcht_xm"
@@ -1138,14 +1138,14 @@ Partial Class IncomesInpForm
         '
         'WagesIdType
         '
-        Me.WagesIdType.DataPropertyName = "ZJLX"
+        Me.WagesIdType.DataPropertyName = "IdType"
         Me.WagesIdType.HeaderText = "证件类型"
         Me.WagesIdType.Name = "jcht_zjlx"
         Me.WagesIdType.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'WagesIdNumber
         '
-        Me.WagesIdNumber.DataPropertyName = "ZJHM"
+        Me.WagesIdNumber.DataPropertyName = "IdNumber"
         Me.WagesIdNumber.HeaderText = "证件号码"
         Me.WagesIdNumber.MaxInputLength = 100
         Me.WagesIdNumber.Name = "jcht_zjhm"
@@ -1153,14 +1153,14 @@ Partial Class IncomesInpForm
         '
         'WagesOtherExemption
         '
-        Me.WagesOtherExemption.DataPropertyName = "YCXBC"
+        Me.WagesOtherExemption.DataPropertyName = "TotalIncome"
         Me.WagesOtherExemption.HeaderText = "一次性补偿收入"
         Me.WagesOtherExemption.MaxInputLength = 19
         Me.WagesOtherExemption.Name = "jcht_ycxbc"
         '
         'WagesSocialBase
         '
-        Me.WagesSocialBase.DataPropertyName = "SNPJGZ"
+        Me.WagesSocialBase.DataPropertyName = "LastYearAverageSalary"
         Me.WagesSocialBase.HeaderText = "当地统计部门公布的上年企业职工年平均工资×3"
         Me.WagesSocialBase.MaxInputLength = 19
         Me.WagesSocialBase.Name = "jcht_snpjgz"
@@ -1168,7 +1168,7 @@ Partial Class IncomesInpForm
         '
         'WagesBasicPension
         '
-        Me.WagesBasicPension.DataPropertyName = "SJJNYL"
+        Me.WagesBasicPension.DataPropertyName = "PensionInsurance"
         Me.WagesBasicPension.HeaderText = "取得补偿时实际缴纳的基本养老保险金"
         Me.WagesBasicPension.MaxInputLength = 19
         Me.WagesBasicPension.Name = "jcht_sjjnyl"
@@ -1176,7 +1176,7 @@ Partial Class IncomesInpForm
         '
         'WagesPensionInsurance
         '
-        Me.WagesPensionInsurance.DataPropertyName = "SJJNYLBX"
+        Me.WagesPensionInsurance.DataPropertyName = "MedicalInsurance"
         Me.WagesPensionInsurance.HeaderText = "取得补偿时实际缴纳的基本医疗保险金"
         Me.WagesPensionInsurance.MaxInputLength = 19
         Me.WagesPensionInsurance.Name = "jcht_sjjnylbx"
@@ -1184,7 +1184,7 @@ Partial Class IncomesInpForm
         '
         'WagesMedicalInsurance
         '
-        Me.WagesMedicalInsurance.DataPropertyName = "SJJNSYBX"
+        Me.WagesMedicalInsurance.DataPropertyName = "UnemploymentInsurance"
         Me.WagesMedicalInsurance.HeaderText = "取得补偿时实际缴纳的失业保险金"
         Me.WagesMedicalInsurance.MaxInputLength = 19
         Me.WagesMedicalInsurance.Name = "jcht_sjjnsybx"
@@ -1192,7 +1192,7 @@ Partial Class IncomesInpForm
         '
         'WagesHousingFund
         '
-        Me.WagesHousingFund.DataPropertyName = "SJJNZFGJJ"
+        Me.WagesHousingFund.DataPropertyName = "HousingFund"
         Me.WagesHousingFund.HeaderText = "取得补偿时实际缴纳的失住房公积金"
         Me.WagesHousingFund.MaxInputLength = 19
         Me.WagesHousingFund.Name = "jcht_sjjnzfgjj"
@@ -1209,7 +1209,7 @@ Partial Class IncomesInpForm
         '
         'WagesWorkYears
         '
-        Me.WagesWorkYears.DataPropertyName = "SJGZNX"
+        Me.WagesWorkYears.DataPropertyName = "WorkYears"
         Me.WagesWorkYears.HeaderText = "实际工作年限"
         Me.WagesWorkYears.MaxInputLength = 19
         Me.WagesWorkYears.Name = "jcht_sjgznx"
@@ -1217,7 +1217,7 @@ Partial Class IncomesInpForm
         '
         'WagesCumulativeYears
         '
-        Me.WagesCumulativeYears.DataPropertyName = "CYJSGZNX"
+        Me.WagesCumulativeYears.DataPropertyName = "CalculationWorkYears"
         Me.WagesCumulativeYears.HeaderText = "法定参与计税的工作年限"
         Me.WagesCumulativeYears.MaxInputLength = 3
         Me.WagesCumulativeYears.Name = "jcht_cyjsgznx"
@@ -1226,7 +1226,7 @@ Partial Class IncomesInpForm
         '
         'WagesDeduction
         '
-        Me.WagesDeduction.DataPropertyName = "KCBZ"
+        Me.WagesDeduction.DataPropertyName = "DeductionStandard"
         Me.WagesDeduction.HeaderText = "工资薪金法定扣除标准"
         Me.WagesDeduction.MaxInputLength = 19
         Me.WagesDeduction.Name = "jcht_kcbz"
@@ -1235,7 +1235,7 @@ Partial Class IncomesInpForm
         '
         'WagesTaxBase
         '
-        Me.WagesTaxBase.DataPropertyName = "SYSLJS"
+        Me.WagesTaxBase.DataPropertyName = "MonthlyTaxableIncome"
         Me.WagesTaxBase.HeaderText = "确定适用税率的基数"
         Me.WagesTaxBase.MaxInputLength = 19
         Me.WagesTaxBase.Name = "jcht_sysljs"
@@ -1243,7 +1243,7 @@ Partial Class IncomesInpForm
         '
         'WagesTaxRate
         '
-        Me.WagesTaxRate.DataPropertyName = "SL"
+        Me.WagesTaxRate.DataPropertyName = "TaxRate"
         Me.WagesTaxRate.HeaderText = "税率"
         Me.WagesTaxRate.MaxInputLength = 19
         Me.WagesTaxRate.Name = "jcht_sl"
@@ -1252,7 +1252,7 @@ Partial Class IncomesInpForm
         '
         'WagesQuickDeduction
         '
-        Me.WagesQuickDeduction.DataPropertyName = "SSKCS"
+        Me.WagesQuickDeduction.DataPropertyName = "QuickDeduction"
         Me.WagesQuickDeduction.HeaderText = "速算扣除数"
         Me.WagesQuickDeduction.MaxInputLength = 19
         Me.WagesQuickDeduction.Name = "jcht_sskcs"
@@ -1261,7 +1261,7 @@ Partial Class IncomesInpForm
         '
         'WagesTaxPayable
         '
-        Me.WagesTaxPayable.DataPropertyName = "YKJSE"
+        Me.WagesTaxPayable.DataPropertyName = "TaxPayable"
         Me.WagesTaxPayable.HeaderText = "应扣缴税额"
         Me.WagesTaxPayable.MaxInputLength = 19
         Me.WagesTaxPayable.Name = "jcht_ykjse"
@@ -1270,7 +1270,7 @@ Partial Class IncomesInpForm
         '
         'WagesTaxReduction
         '
-        Me.WagesTaxReduction.DataPropertyName = "PZJMSE"
+        Me.WagesTaxReduction.DataPropertyName = "ApprovedReduction"
         Me.WagesTaxReduction.HeaderText = "批准减免税额"
         Me.WagesTaxReduction.MaxInputLength = 19
         Me.WagesTaxReduction.Name = "jcht_pzjmse"
@@ -1278,7 +1278,7 @@ Partial Class IncomesInpForm
         '
         'WagesTaxWithheld
         '
-        Me.WagesTaxWithheld.DataPropertyName = "SJKJSE"
+        Me.WagesTaxWithheld.DataPropertyName = "ActualTaxPayable"
         Me.WagesTaxWithheld.HeaderText = "实际扣缴税额"
         Me.WagesTaxWithheld.MaxInputLength = 19
         Me.WagesTaxWithheld.Name = "jcht_sjkjse"
@@ -1287,7 +1287,7 @@ Partial Class IncomesInpForm
         '
         'tshy_xm
         '
-        Me.tshy_xm.DataPropertyName = "XM"
+        Me.tshy_xm.DataPropertyName = "PersonName"
         Me.tshy_xm.HeaderText = "姓名"
         Me.tshy_xm.MaxInputLength = 40
         Me.tshy_xm.Name = "tshy_xm"
@@ -1295,14 +1295,14 @@ Partial Class IncomesInpForm
         '
         'tshy_zjlx
         '
-        Me.tshy_zjlx.DataPropertyName = "ZJLX"
+        Me.tshy_zjlx.DataPropertyName = "IdType"
         Me.tshy_zjlx.HeaderText = "证照类型"
         Me.tshy_zjlx.Name = "tshy_zjlx"
         Me.tshy_zjlx.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'tshy_zjhm
         '
-        Me.tshy_zjhm.DataPropertyName = "ZJHM"
+        Me.tshy_zjhm.DataPropertyName = "IdNumber"
         Me.tshy_zjhm.HeaderText = "证照号码"
         Me.tshy_zjhm.MaxInputLength = 100
         Me.tshy_zjhm.Name = "tshy_zjhm"
@@ -1310,7 +1310,7 @@ Partial Class IncomesInpForm
         '
         'EstimatedIncomeTotal
         '
-        Me.EstimatedIncomeTotal.DataPropertyName = "YJSRHZ"
+        Me.EstimatedIncomeTotal.DataPropertyName = "ExpectedIncomeTotal"
         Me.EstimatedIncomeTotal.HeaderText = "预缴期间收入汇总数"
         Me.EstimatedIncomeTotal.MaxInputLength = 19
         Me.EstimatedIncomeTotal.Name = "tshy_yjsrhz"
@@ -1318,7 +1318,7 @@ Partial Class IncomesInpForm
         '
         'EstimatedStandardAmount
         '
-        Me.EstimatedStandardAmount.DataPropertyName = "YJBZSHZ"
+        Me.EstimatedStandardAmount.DataPropertyName = "ExpectedTaxFreeIncome"
         Me.EstimatedStandardAmount.HeaderText = "预缴期间不征税所得汇总数"
         Me.EstimatedStandardAmount.MaxInputLength = 19
         Me.EstimatedStandardAmount.Name = "tshy_yjbzshz"
@@ -1326,7 +1326,7 @@ Partial Class IncomesInpForm
         '
         'EstimatedCumulativeDeduction
         '
-        Me.EstimatedCumulativeDeduction.DataPropertyName = "YJKCJZHZ"
+        Me.EstimatedCumulativeDeduction.DataPropertyName = "ExpectedDeductionTotal"
         Me.EstimatedCumulativeDeduction.HeaderText = "预缴期间准予扣除的捐赠额汇总"
         Me.EstimatedCumulativeDeduction.MaxInputLength = 19
         Me.EstimatedCumulativeDeduction.Name = "tshy_yjkcjzhz"
@@ -1334,7 +1334,7 @@ Partial Class IncomesInpForm
         '
         'EstimatedTaxableTotal
         '
-        Me.EstimatedTaxableTotal.DataPropertyName = "YJYNSSDEHZ"
+        Me.EstimatedTaxableTotal.DataPropertyName = "ExpectedTaxableIncome"
         Me.EstimatedTaxableTotal.HeaderText = "预缴期间应纳税所得汇总"
         Me.EstimatedTaxableTotal.MaxInputLength = 19
         Me.EstimatedTaxableTotal.Name = "tshy_yjynssdehz"
@@ -1343,7 +1343,7 @@ Partial Class IncomesInpForm
         '
         'tshy_kcbz
         '
-        Me.tshy_kcbz.DataPropertyName = "KCBZ"
+        Me.tshy_kcbz.DataPropertyName = "DeductionStandard"
         Me.tshy_kcbz.HeaderText = "工资薪金法定扣除标准"
         Me.tshy_kcbz.MaxInputLength = 19
         Me.tshy_kcbz.Name = "tshy_kcbz"
@@ -1352,7 +1352,7 @@ Partial Class IncomesInpForm
         '
         'tshy_sysljs
         '
-        Me.tshy_sysljs.DataPropertyName = "SYSLJS"
+        Me.tshy_sysljs.DataPropertyName = "CumulativeTaxableIncome"
         Me.tshy_sysljs.HeaderText = "确定适用税率的基数"
         Me.tshy_sysljs.MaxInputLength = 19
         Me.tshy_sysljs.Name = "tshy_sysljs"
@@ -1361,7 +1361,7 @@ Partial Class IncomesInpForm
         '
         'tshy_sl
         '
-        Me.tshy_sl.DataPropertyName = "SL"
+        Me.tshy_sl.DataPropertyName = "TaxRate"
         Me.tshy_sl.HeaderText = "税率"
         Me.tshy_sl.MaxInputLength = 19
         Me.tshy_sl.Name = "tshy_sl"
@@ -1370,7 +1370,7 @@ Partial Class IncomesInpForm
         '
         'tshy_sskcs
         '
-        Me.tshy_sskcs.DataPropertyName = "SSKCS"
+        Me.tshy_sskcs.DataPropertyName = "QuickDeduction"
         Me.tshy_sskcs.HeaderText = "速算扣除数"
         Me.tshy_sskcs.MaxInputLength = 19
         Me.tshy_sskcs.Name = "tshy_sskcs"
@@ -1379,7 +1379,7 @@ Partial Class IncomesInpForm
         '
         'tshy_qnynse
         '
-        Me.tshy_qnynse.DataPropertyName = "QNYNSE"
+        Me.tshy_qnynse.DataPropertyName = "AnnualTaxDue"
         Me.tshy_qnynse.HeaderText = "全年应纳税额"
         Me.tshy_qnynse.MaxInputLength = 19
         Me.tshy_qnynse.Name = "tshy_qnynse"
@@ -1388,7 +1388,7 @@ Partial Class IncomesInpForm
         '
         'tshy_qnyjse
         '
-        Me.tshy_qnyjse.DataPropertyName = "QNYJSE"
+        Me.tshy_qnyjse.DataPropertyName = "AnnualTaxPaid"
         Me.tshy_qnyjse.HeaderText = "全年已预缴税额"
         Me.tshy_qnyjse.MaxInputLength = 19
         Me.tshy_qnyjse.Name = "tshy_qnyjse"
@@ -1396,7 +1396,7 @@ Partial Class IncomesInpForm
         '
         'tshy_ykjse
         '
-        Me.tshy_ykjse.DataPropertyName = "YKJSE"
+        Me.tshy_ykjse.DataPropertyName = "TaxDifference"
         Me.tshy_ykjse.HeaderText = "应扣缴税额"
         Me.tshy_ykjse.MaxInputLength = 19
         Me.tshy_ykjse.Name = "tshy_ykjse"
@@ -1405,7 +1405,7 @@ Partial Class IncomesInpForm
         '
         'tshy_pzjmse
         '
-        Me.tshy_pzjmse.DataPropertyName = "PZJMSE"
+        Me.tshy_pzjmse.DataPropertyName = "ReliefAmount"
         Me.tshy_pzjmse.HeaderText = "批准减免税额"
         Me.tshy_pzjmse.MaxInputLength = 19
         Me.tshy_pzjmse.Name = "tshy_pzjmse"
@@ -1413,7 +1413,7 @@ Partial Class IncomesInpForm
         '
         'tshy_sjkjse
         '
-        Me.tshy_sjkjse.DataPropertyName = "SJKJSE"
+        Me.tshy_sjkjse.DataPropertyName = "WithheldTaxAmount"
         Me.tshy_sjkjse.HeaderText = "实际扣缴税额"
         Me.tshy_sjkjse.MaxInputLength = 19
         Me.tshy_sjkjse.Name = "tshy_sjkjse"
@@ -1422,7 +1422,7 @@ Partial Class IncomesInpForm
         '
         'AnnualName
         '
-        Me.AnnualName.DataPropertyName = "XM"
+        Me.AnnualName.DataPropertyName = "PersonName"
         Me.AnnualName.HeaderText = "姓名"
         Me.AnnualName.MaxInputLength = 40
         Me.AnnualName.Name = "qnjj_xm"
@@ -1430,14 +1430,14 @@ Partial Class IncomesInpForm
         '
         'AnnualIdType
         '
-        Me.AnnualIdType.DataPropertyName = "ZJLX"
+        Me.AnnualIdType.DataPropertyName = "IdType"
         Me.AnnualIdType.HeaderText = "证件类型"
         Me.AnnualIdType.Name = "qnjj_zjlx"
         Me.AnnualIdType.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'AnnualIdNumber
         '
-        Me.AnnualIdNumber.DataPropertyName = "ZJHM"
+        Me.AnnualIdNumber.DataPropertyName = "IdNumber"
         Me.AnnualIdNumber.HeaderText = "证件号码"
         Me.AnnualIdNumber.MaxInputLength = 100
         Me.AnnualIdNumber.Name = "qnjj_zjhm"
@@ -1445,7 +1445,7 @@ Partial Class IncomesInpForm
         '
         'AnnualYearExemption
         '
-        Me.AnnualYearExemption.DataPropertyName = "QNYCXJJ"
+        Me.AnnualYearExemption.DataPropertyName = "AnnualBonus"
         Me.AnnualYearExemption.HeaderText = "全年一次性奖金"
         Me.AnnualYearExemption.MaxInputLength = 19
         Me.AnnualYearExemption.Name = "qnjj_qnycxjj"
@@ -1453,7 +1453,7 @@ Partial Class IncomesInpForm
         '
         'AnnualPolicyDeduction
         '
-        Me.AnnualPolicyDeduction.DataPropertyName = "DYZCGZ"
+        Me.AnnualPolicyDeduction.DataPropertyName = "MonthlyTaxableSalary"
         Me.AnnualPolicyDeduction.HeaderText = "当月正常工资薪金所得"
         Me.AnnualPolicyDeduction.MaxInputLength = 19
         Me.AnnualPolicyDeduction.Name = "qnjj_dyzcgz"
@@ -1462,7 +1462,7 @@ Partial Class IncomesInpForm
         '
         'AnnualDeduction
         '
-        Me.AnnualDeduction.DataPropertyName = "KCBZ"
+        Me.AnnualDeduction.DataPropertyName = "DeductionStandard"
         Me.AnnualDeduction.HeaderText = "工资薪金法定扣除标准"
         Me.AnnualDeduction.MaxInputLength = 19
         Me.AnnualDeduction.Name = "qnjj_kcbz"
@@ -1471,7 +1471,7 @@ Partial Class IncomesInpForm
         '
         'AnnualExcessDeduction
         '
-        Me.AnnualExcessDeduction.DataPropertyName = "GZYKCBZCE"
+        Me.AnnualExcessDeduction.DataPropertyName = "ExcessOverDeduction"
         Me.AnnualExcessDeduction.FillWeight = 140.0!
         Me.AnnualExcessDeduction.HeaderText = "当月正常工资薪金所得减法定扣除标准的差额(差额如为零或正数时则必须填写为零)"
         Me.AnnualExcessDeduction.MaxInputLength = 19
@@ -1482,7 +1482,7 @@ Partial Class IncomesInpForm
         '
         'AnnualTaxBase
         '
-        Me.AnnualTaxBase.DataPropertyName = "QDSLJS"
+        Me.AnnualTaxBase.DataPropertyName = "MonthlyTaxableAmount"
         Me.AnnualTaxBase.FillWeight = 140.0!
         Me.AnnualTaxBase.HeaderText = "确定税率的基数(如此项为负数则应纳税所得额\税率\速算扣除数\应扣缴税额\已扣缴税额均必须填写零)"
         Me.AnnualTaxBase.MaxInputLength = 19
@@ -1502,7 +1502,7 @@ Partial Class IncomesInpForm
         '
         'AnnualTaxRate
         '
-        Me.AnnualTaxRate.DataPropertyName = "SL"
+        Me.AnnualTaxRate.DataPropertyName = "TaxRate"
         Me.AnnualTaxRate.HeaderText = "税率(按照""确定税率的基数""所查找的税率)"
         Me.AnnualTaxRate.MaxInputLength = 19
         Me.AnnualTaxRate.Name = "qnjj_sl"
@@ -1511,7 +1511,7 @@ Partial Class IncomesInpForm
         '
         'AnnualQuickDeduction
         '
-        Me.AnnualQuickDeduction.DataPropertyName = "SSKCS"
+        Me.AnnualQuickDeduction.DataPropertyName = "QuickDeduction"
         Me.AnnualQuickDeduction.HeaderText = "速算扣除数(按照""确定税率的基数""所查找的税率)"
         Me.AnnualQuickDeduction.MaxInputLength = 19
         Me.AnnualQuickDeduction.Name = "qnjj_sskcs"
@@ -1520,7 +1520,7 @@ Partial Class IncomesInpForm
         '
         'AnnualTaxPayable
         '
-        Me.AnnualTaxPayable.DataPropertyName = "YKJSE"
+        Me.AnnualTaxPayable.DataPropertyName = "TaxPayable"
         Me.AnnualTaxPayable.HeaderText = "应扣缴税额"
         Me.AnnualTaxPayable.MaxInputLength = 19
         Me.AnnualTaxPayable.Name = "qnjj_ykjse"
@@ -1529,7 +1529,7 @@ Partial Class IncomesInpForm
         '
         'AnnualTaxReduction
         '
-        Me.AnnualTaxReduction.DataPropertyName = "PZJMSE"
+        Me.AnnualTaxReduction.DataPropertyName = "ReliefAmount"
         Me.AnnualTaxReduction.HeaderText = "批准减免税额"
         Me.AnnualTaxReduction.MaxInputLength = 19
         Me.AnnualTaxReduction.Name = "qnjj_pzjmse"
@@ -1537,7 +1537,7 @@ Partial Class IncomesInpForm
         '
         'AnnualTaxWithheld
         '
-        Me.AnnualTaxWithheld.DataPropertyName = "SJKJSE"
+        Me.AnnualTaxWithheld.DataPropertyName = "ActualWithheldTax"
         Me.AnnualTaxWithheld.HeaderText = "实际扣缴税额"
         Me.AnnualTaxWithheld.MaxInputLength = 19
         Me.AnnualTaxWithheld.Name = "qnjj_sjkjse"
@@ -1546,7 +1546,7 @@ Partial Class IncomesInpForm
         '
         'PensionName
         '
-        Me.PensionName.DataPropertyName = "XM"
+        Me.PensionName.DataPropertyName = "PersonName"
         Me.PensionName.HeaderText = "姓名"
         Me.PensionName.MaxInputLength = 40
         Me.PensionName.Name = "zfnj_xm"
@@ -1554,14 +1554,14 @@ Partial Class IncomesInpForm
         '
         'PensionIdType
         '
-        Me.PensionIdType.DataPropertyName = "ZJLX"
+        Me.PensionIdType.DataPropertyName = "IdType"
         Me.PensionIdType.HeaderText = "证件类型"
         Me.PensionIdType.Name = "zfnj_zjlx"
         Me.PensionIdType.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'PensionIdNumber
         '
-        Me.PensionIdNumber.DataPropertyName = "ZJHM"
+        Me.PensionIdNumber.DataPropertyName = "IdNumber"
         Me.PensionIdNumber.HeaderText = "证件号码"
         Me.PensionIdNumber.MaxInputLength = 100
         Me.PensionIdNumber.Name = "zfnj_zjhm"
@@ -1569,14 +1569,14 @@ Partial Class IncomesInpForm
         '
         'PensionPaymentMethod
         '
-        Me.PensionPaymentMethod.DataPropertyName = "ZFFS"
+        Me.PensionPaymentMethod.DataPropertyName = "PaymentMode"
         Me.PensionPaymentMethod.HeaderText = "支付方式"
         Me.PensionPaymentMethod.Name = "zfnj_zffs"
         Me.PensionPaymentMethod.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'PensionPaidAmount
         '
-        Me.PensionPaidAmount.DataPropertyName = "ZFJE"
+        Me.PensionPaidAmount.DataPropertyName = "PaymentAmount"
         Me.PensionPaidAmount.HeaderText = "支付金额"
         Me.PensionPaidAmount.MaxInputLength = 19
         Me.PensionPaidAmount.Name = "zfnj_zfje"
@@ -1584,7 +1584,7 @@ Partial Class IncomesInpForm
         '
         'PensionPersonalBalance
         '
-        Me.PensionPersonalBalance.DataPropertyName = "GRZHYE"
+        Me.PensionPersonalBalance.DataPropertyName = "PersonalAccountBalance"
         Me.PensionPersonalBalance.HeaderText = "个人帐户余额"
         Me.PensionPersonalBalance.MaxInputLength = 19
         Me.PensionPersonalBalance.Name = "zfnj_grzhye"
@@ -1592,7 +1592,7 @@ Partial Class IncomesInpForm
         '
         'PensionUnpaidAmount
         '
-        Me.PensionUnpaidAmount.DataPropertyName = "WSNJJE"
+        Me.PensionUnpaidAmount.DataPropertyName = "UntaxedAnnuityAmount"
         Me.PensionUnpaidAmount.HeaderText = "完税年金金额"
         Me.PensionUnpaidAmount.MaxInputLength = 19
         Me.PensionUnpaidAmount.Name = "zfnj_wsnjje"
@@ -1609,7 +1609,7 @@ Partial Class IncomesInpForm
         '
         'PensionTaxRate
         '
-        Me.PensionTaxRate.DataPropertyName = "SL"
+        Me.PensionTaxRate.DataPropertyName = "TaxRate"
         Me.PensionTaxRate.HeaderText = "税率"
         Me.PensionTaxRate.MaxInputLength = 19
         Me.PensionTaxRate.Name = "zfnj_sl"
@@ -1618,7 +1618,7 @@ Partial Class IncomesInpForm
         '
         'PensionQuickDeduction
         '
-        Me.PensionQuickDeduction.DataPropertyName = "SSKCS"
+        Me.PensionQuickDeduction.DataPropertyName = "QuickDeduction"
         Me.PensionQuickDeduction.HeaderText = "速算扣除数"
         Me.PensionQuickDeduction.MaxInputLength = 19
         Me.PensionQuickDeduction.Name = "zfnj_sskcs"
@@ -1636,7 +1636,7 @@ Partial Class IncomesInpForm
         '
         'PensionTaxWithheld
         '
-        Me.PensionTaxWithheld.DataPropertyName = "SJKJSE"
+        Me.PensionTaxWithheld.DataPropertyName = "ActualTaxableAmount"
         Me.PensionTaxWithheld.HeaderText = "实际扣缴税额"
         Me.PensionTaxWithheld.MaxInputLength = 19
         Me.PensionTaxWithheld.Name = "zfnj_sjkjse"
@@ -1645,7 +1645,7 @@ Partial Class IncomesInpForm
         '
         'AnnuityName
         '
-        Me.AnnuityName.DataPropertyName = "XM"
+        Me.AnnuityName.DataPropertyName = "Name"
         Me.AnnuityName.HeaderText = "姓名"
         Me.AnnuityName.MaxInputLength = 40
         Me.AnnuityName.Name = "jfnj_xm"
@@ -1653,14 +1653,14 @@ Partial Class IncomesInpForm
         '
         'AnnuityIdType
         '
-        Me.AnnuityIdType.DataPropertyName = "ZJLX"
+        Me.AnnuityIdType.DataPropertyName = "IdType"
         Me.AnnuityIdType.HeaderText = "证件类型"
         Me.AnnuityIdType.Name = "jfnj_zjlx"
         Me.AnnuityIdType.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'AnnuityIdNumber
         '
-        Me.AnnuityIdNumber.DataPropertyName = "ZJHM"
+        Me.AnnuityIdNumber.DataPropertyName = "IdNumber"
         Me.AnnuityIdNumber.HeaderText = "证件号码"
         Me.AnnuityIdNumber.MaxInputLength = 100
         Me.AnnuityIdNumber.Name = "jfnj_zjhm"
@@ -1668,7 +1668,7 @@ Partial Class IncomesInpForm
         '
         'AnnuityOtherTotal
         '
-        Me.AnnuityOtherTotal.DataPropertyName = "QTZGNJZE"
+        Me.AnnuityOtherTotal.DataPropertyName = "OtherStaffAnnuity"
         Me.AnnuityOtherTotal.HeaderText = "本期单位为全体职工缴纳年金总额"
         Me.AnnuityOtherTotal.MaxInputLength = 19
         Me.AnnuityOtherTotal.Name = "jfnj_qtzgnjze"
@@ -1676,7 +1676,7 @@ Partial Class IncomesInpForm
         '
         'AnnuityUnitPaid
         '
-        Me.AnnuityUnitPaid.DataPropertyName = "DWJNNJ"
+        Me.AnnuityUnitPaid.DataPropertyName = "EmployerAnnuity"
         Me.AnnuityUnitPaid.HeaderText = "单位为该职工个人缴纳年金金额"
         Me.AnnuityUnitPaid.MaxInputLength = 19
         Me.AnnuityUnitPaid.Name = "jfnj_DWJNNJ"
@@ -1684,7 +1684,7 @@ Partial Class IncomesInpForm
         '
         'AnnuityPersonalPaid
         '
-        Me.AnnuityPersonalPaid.DataPropertyName = "GRJFNJ"
+        Me.AnnuityPersonalPaid.DataPropertyName = "EmployeePaidAnnuity"
         Me.AnnuityPersonalPaid.HeaderText = "个人缴付年金"
         Me.AnnuityPersonalPaid.MaxInputLength = 19
         Me.AnnuityPersonalPaid.Name = "jfnj_grjfnj"
@@ -1692,7 +1692,7 @@ Partial Class IncomesInpForm
         '
         'AnnuityPaidTotal
         '
-        Me.AnnuityPaidTotal.DataPropertyName = "JFNJHJ"
+        Me.AnnuityPaidTotal.DataPropertyName = "AnnuityPaymentTotal"
         Me.AnnuityPaidTotal.HeaderText = "合计"
         Me.AnnuityPaidTotal.MaxInputLength = 19
         Me.AnnuityPaidTotal.Name = "jfnj_jfnjhj"
@@ -1700,7 +1700,7 @@ Partial Class IncomesInpForm
         '
         'AnnuityUnitTaxableWage
         '
-        Me.AnnuityUnitTaxableWage.DataPropertyName = "DWSNDGZJS"
+        Me.AnnuityUnitTaxableWage.DataPropertyName = "EmployerPriorYearSalary"
         Me.AnnuityUnitTaxableWage.HeaderText = "本单位上年度缴费工资基数"
         Me.AnnuityUnitTaxableWage.MaxInputLength = 19
         Me.AnnuityUnitTaxableWage.Name = "jfnj_dwsndgzjs"
@@ -1708,7 +1708,7 @@ Partial Class IncomesInpForm
         '
         'AnnuityUnitRatio
         '
-        Me.AnnuityUnitRatio.DataPropertyName = "GDJFBL"
+        Me.AnnuityUnitRatio.DataPropertyName = "FixedContributionRate"
         Me.AnnuityUnitRatio.HeaderText = "国家规定缴费比例(%)"
         Me.AnnuityUnitRatio.MaxInputLength = 19
         Me.AnnuityUnitRatio.Name = "jfnj_gdjfbl"
@@ -1716,7 +1716,7 @@ Partial Class IncomesInpForm
         '
         'AnnuityTotalCap
         '
-        Me.AnnuityTotalCap.DataPropertyName = "ABZJFNJZE"
+        Me.AnnuityTotalCap.DataPropertyName = "AnnuityStandardAmount"
         Me.AnnuityTotalCap.HeaderText = "单位按国家规定标准缴付年金总额"
         Me.AnnuityTotalCap.MaxInputLength = 19
         Me.AnnuityTotalCap.Name = "jfnj_abzjfnjze"
@@ -1725,7 +1725,7 @@ Partial Class IncomesInpForm
         '
         'AnnuityPersonalPayable
         '
-        Me.AnnuityPersonalPayable.DataPropertyName = "GRNJFTJE"
+        Me.AnnuityPersonalPayable.DataPropertyName = "PersonalAnnuityShare"
         Me.AnnuityPersonalPayable.HeaderText = "职工个人应缴纳个人所得税的年金分摊金额"
         Me.AnnuityPersonalPayable.MaxInputLength = 19
         Me.AnnuityPersonalPayable.Name = "jfnj_grnjftje"
@@ -1734,7 +1734,7 @@ Partial Class IncomesInpForm
         '
         'AnnuityPriorYearWage
         '
-        Me.AnnuityPriorYearWage.DataPropertyName = "SNDBRGZJS"
+        Me.AnnuityPriorYearWage.DataPropertyName = "PriorYearSalary"
         Me.AnnuityPriorYearWage.HeaderText = "上年度本人缴费工资基数"
         Me.AnnuityPriorYearWage.MaxInputLength = 19
         Me.AnnuityPriorYearWage.Name = "jfnj_sndbrgzjs"
@@ -1742,7 +1742,7 @@ Partial Class IncomesInpForm
         '
         'AnnuityPriorYearCurrent
         '
-        Me.AnnuityPriorYearCurrent.DataPropertyName = "SNDBDQGZ"
+        Me.AnnuityPriorYearCurrent.DataPropertyName = "CurrentYearSalary"
         Me.AnnuityPriorYearCurrent.HeaderText = "本地区上一年度职工月平均工资*3"
         Me.AnnuityPriorYearCurrent.MaxInputLength = 19
         Me.AnnuityPriorYearCurrent.Name = "jfnj_sndbdqgz"
@@ -1750,7 +1750,7 @@ Partial Class IncomesInpForm
         '
         'AnnuityRatio
         '
-        Me.AnnuityRatio.DataPropertyName = "GDJFNJBL"
+        Me.AnnuityRatio.DataPropertyName = "AnnuityContributionRate"
         Me.AnnuityRatio.HeaderText = "国家规定个人缴付年金比例(%)"
         Me.AnnuityRatio.MaxInputLength = 19
         Me.AnnuityRatio.Name = "jfnj_gdjfnjbl"
@@ -1758,7 +1758,7 @@ Partial Class IncomesInpForm
         '
         'JfnjGdTotal
         '
-        Me.JfnjGdTotal.DataPropertyName = "GDJFNJBZE"
+        Me.JfnjGdTotal.DataPropertyName = "AnnuityContributionCeiling"
         Me.JfnjGdTotal.HeaderText = "国家规定个人缴付年金标准额"
         Me.JfnjGdTotal.MaxInputLength = 19
         Me.JfnjGdTotal.Name = "jfnj_gdjfnjbze"
@@ -1767,7 +1767,7 @@ Partial Class IncomesInpForm
         '
         'JfnjTaxableIncome
         '
-        Me.JfnjTaxableIncome.DataPropertyName = "JFNJYNSSDE"
+        Me.JfnjTaxableIncome.DataPropertyName = "AnnuityTaxableAmount"
         Me.JfnjTaxableIncome.HeaderText = "个人交付年金的应纳税所得额"
         Me.JfnjTaxableIncome.MaxInputLength = 19
         Me.JfnjTaxableIncome.Name = "jfnj_jfnjynssde"
@@ -1776,7 +1776,7 @@ Partial Class IncomesInpForm
         '
         'JfnjIncomeBase
         '
-        Me.JfnjIncomeBase.DataPropertyName = "CBZNJSR"
+        Me.JfnjIncomeBase.DataPropertyName = "ExcessAnnuityIncome"
         Me.JfnjIncomeBase.HeaderText = "超标准年金收入"
         Me.JfnjIncomeBase.MaxInputLength = 19
         Me.JfnjIncomeBase.Name = "jfnj_cbznjsr"
@@ -1785,7 +1785,7 @@ Partial Class IncomesInpForm
         '
         'dbgry_xm
         '
-        Me.dbgry_xm.DataPropertyName = "XM"
+        Me.dbgry_xm.DataPropertyName = "PersonName"
         Me.dbgry_xm.HeaderText = "姓名"
         Me.dbgry_xm.MaxInputLength = 40
         Me.dbgry_xm.Name = "dbgry_xm"
@@ -1793,14 +1793,14 @@ Partial Class IncomesInpForm
         '
         'DbgryIdType
         '
-        Me.DbgryIdType.DataPropertyName = "ZJLX"
+        Me.DbgryIdType.DataPropertyName = "IdType"
         Me.DbgryIdType.HeaderText = "证件类型"
         Me.DbgryIdType.Name = "dbgry_zjlx"
         Me.DbgryIdType.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'DbgryIdNumber
         '
-        Me.DbgryIdNumber.DataPropertyName = "ZJHM"
+        Me.DbgryIdNumber.DataPropertyName = "IdNumber"
         Me.DbgryIdNumber.HeaderText = "证件号码"
         Me.DbgryIdNumber.MaxInputLength = 100
         Me.DbgryIdNumber.Name = "dbgry_zjhm"
@@ -1808,7 +1808,7 @@ Partial Class IncomesInpForm
         '
         'dbgry_cbf
         '
-        Me.dbgry_cbf.DataPropertyName = "CBF"
+        Me.dbgry_cbf.DataPropertyName = "CostFee"
         Me.dbgry_cbf.HeaderText = "承包费"
         Me.dbgry_cbf.MaxInputLength = 19
         Me.dbgry_cbf.Name = "dbgry_cbf"
@@ -1824,7 +1824,7 @@ Partial Class IncomesInpForm
         '
         'dbgry_dycbf
         '
-        Me.dbgry_dycbf.DataPropertyName = "DYCBF"
+        Me.dbgry_dycbf.DataPropertyName = "IncomeAmount"
         Me.dbgry_dycbf.HeaderText = "当月承包费"
         Me.dbgry_dycbf.MaxInputLength = 19
         Me.dbgry_dycbf.Name = "dbgry_dycbf"
@@ -1832,7 +1832,7 @@ Partial Class IncomesInpForm
         '
         'dbgry_jbylj
         '
-        Me.dbgry_jbylj.DataPropertyName = "JBYLJ"
+        Me.dbgry_jbylj.DataPropertyName = "BasicPensionInsurance"
         Me.dbgry_jbylj.HeaderText = "基本养老保险金"
         Me.dbgry_jbylj.MaxInputLength = 19
         Me.dbgry_jbylj.Name = "dbgry_jbylj"
@@ -1840,7 +1840,7 @@ Partial Class IncomesInpForm
         '
         'DbgryMedicalInsurance
         '
-        Me.DbgryMedicalInsurance.DataPropertyName = "YLBXJ"
+        Me.DbgryMedicalInsurance.DataPropertyName = "MedicalInsurance"
         Me.DbgryMedicalInsurance.HeaderText = "基本医疗保险金"
         Me.DbgryMedicalInsurance.MaxInputLength = 19
         Me.DbgryMedicalInsurance.Name = "dbgry_ylbxj"
@@ -1848,7 +1848,7 @@ Partial Class IncomesInpForm
         '
         'DbgryUnemploymentInsurance
         '
-        Me.DbgryUnemploymentInsurance.DataPropertyName = "SYBXJ"
+        Me.DbgryUnemploymentInsurance.DataPropertyName = "UnemploymentInsurance"
         Me.DbgryUnemploymentInsurance.HeaderText = "失业保险金"
         Me.DbgryUnemploymentInsurance.MaxInputLength = 19
         Me.DbgryUnemploymentInsurance.Name = "dbgry_sybxj"
@@ -1856,7 +1856,7 @@ Partial Class IncomesInpForm
         '
         'DbgryInjuryInsurance
         '
-        Me.DbgryInjuryInsurance.DataPropertyName = "GSBXJ"
+        Me.DbgryInjuryInsurance.DataPropertyName = "WorkInjuryInsurance"
         Me.DbgryInjuryInsurance.HeaderText = "工伤保险基金"
         Me.DbgryInjuryInsurance.MaxInputLength = 19
         Me.DbgryInjuryInsurance.Name = "dbgry_gsbxj"
@@ -1864,7 +1864,7 @@ Partial Class IncomesInpForm
         '
         'DbgryHousingFund
         '
-        Me.DbgryHousingFund.DataPropertyName = "ZFGJJ"
+        Me.DbgryHousingFund.DataPropertyName = "HousingFund"
         Me.DbgryHousingFund.HeaderText = "住房公积金"
         Me.DbgryHousingFund.MaxInputLength = 19
         Me.DbgryHousingFund.Name = "dbgry_zfgjj"
@@ -1872,7 +1872,7 @@ Partial Class IncomesInpForm
         '
         'DbgrySpecialDeductionTotal
         '
-        Me.DbgrySpecialDeductionTotal.DataPropertyName = "GYXJZE"
+        Me.DbgrySpecialDeductionTotal.DataPropertyName = "SpecialDeductionTotal"
         Me.DbgrySpecialDeductionTotal.HeaderText = "通过非赢利性机构/国家机关的公益性捐赠额"
         Me.DbgrySpecialDeductionTotal.MaxInputLength = 19
         Me.DbgrySpecialDeductionTotal.Name = "dbgry_gyxjze"
@@ -1880,7 +1880,7 @@ Partial Class IncomesInpForm
         '
         'DbgryDeductionNote
         '
-        Me.DbgryDeductionNote.DataPropertyName = "KCBZ"
+        Me.DbgryDeductionNote.DataPropertyName = "DeductionStandard"
         Me.DbgryDeductionNote.HeaderText = "工资薪金法定扣除标准"
         Me.DbgryDeductionNote.MaxInputLength = 19
         Me.DbgryDeductionNote.Name = "dbgry_kcbz"
@@ -1896,7 +1896,7 @@ Partial Class IncomesInpForm
         '
         'dbgry_sl
         '
-        Me.dbgry_sl.DataPropertyName = "SL"
+        Me.dbgry_sl.DataPropertyName = "TaxRate"
         Me.dbgry_sl.HeaderText = "税率"
         Me.dbgry_sl.MaxInputLength = 19
         Me.dbgry_sl.Name = "dbgry_sl"
@@ -1904,7 +1904,7 @@ Partial Class IncomesInpForm
         '
         'dbgry_sskcs
         '
-        Me.dbgry_sskcs.DataPropertyName = "SSKCS"
+        Me.dbgry_sskcs.DataPropertyName = "QuickDeduction"
         Me.dbgry_sskcs.HeaderText = "速算扣除数"
         Me.dbgry_sskcs.MaxInputLength = 19
         Me.dbgry_sskcs.Name = "dbgry_sskcs"
@@ -1912,7 +1912,7 @@ Partial Class IncomesInpForm
         '
         'dbgry_ykjse
         '
-        Me.dbgry_ykjse.DataPropertyName = "YKJSE"
+        Me.dbgry_ykjse.DataPropertyName = "WithheldTax"
         Me.dbgry_ykjse.HeaderText = "应扣缴税额"
         Me.dbgry_ykjse.MaxInputLength = 19
         Me.dbgry_ykjse.Name = "dbgry_ykjse"
@@ -1920,7 +1920,7 @@ Partial Class IncomesInpForm
         '
         'dbgry_sjkjse
         '
-        Me.dbgry_sjkjse.DataPropertyName = "SJKJSE"
+        Me.dbgry_sjkjse.DataPropertyName = "ActualWithheldTax"
         Me.dbgry_sjkjse.HeaderText = "实际扣缴税额"
         Me.dbgry_sjkjse.MaxInputLength = 19
         Me.dbgry_sjkjse.Name = "dbgry_sjkjse"
@@ -1928,7 +1928,7 @@ Partial Class IncomesInpForm
         '
         'GpqqName
         '
-        Me.GpqqName.DataPropertyName = "XM"
+        Me.GpqqName.DataPropertyName = "Name"
         Me.GpqqName.HeaderText = "姓名"
         Me.GpqqName.MaxInputLength = 40
         Me.GpqqName.Name = "gpqq_xm"
@@ -1936,14 +1936,14 @@ Partial Class IncomesInpForm
         '
         'GpqqIdType
         '
-        Me.GpqqIdType.DataPropertyName = "ZJLX"
+        Me.GpqqIdType.DataPropertyName = "IdType"
         Me.GpqqIdType.HeaderText = "证件类型"
         Me.GpqqIdType.Name = "gpqq_zjlx"
         Me.GpqqIdType.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'GpqqIdNumber
         '
-        Me.GpqqIdNumber.DataPropertyName = "ZJHM"
+        Me.GpqqIdNumber.DataPropertyName = "IdNumber"
         Me.GpqqIdNumber.HeaderText = "证件号码"
         Me.GpqqIdNumber.MaxInputLength = 100
         Me.GpqqIdNumber.Name = "gpqq_zjhm"
@@ -1951,7 +1951,7 @@ Partial Class IncomesInpForm
         '
         'GpqqCurrentIncome
         '
-        Me.GpqqCurrentIncome.DataPropertyName = "XQSR"
+        Me.GpqqCurrentIncome.DataPropertyName = "ExerciseIncome"
         Me.GpqqCurrentIncome.HeaderText = "行权收入"
         Me.GpqqCurrentIncome.MaxInputLength = 19
         Me.GpqqCurrentIncome.Name = "gpqq_xqsr"
@@ -1959,7 +1959,7 @@ Partial Class IncomesInpForm
         '
         'GpqqMonthlyTotal
         '
-        Me.GpqqMonthlyTotal.DataPropertyName = "GDYFS"
+        Me.GpqqMonthlyTotal.DataPropertyName = "GrantDiscount"
         Me.GpqqMonthlyTotal.HeaderText = "规定月份数"
         Me.GpqqMonthlyTotal.MaxInputLength = 19
         Me.GpqqMonthlyTotal.Name = "gpqq_gdyfs"
@@ -1975,7 +1975,7 @@ Partial Class IncomesInpForm
         '
         'GpqqTaxRate
         '
-        Me.GpqqTaxRate.DataPropertyName = "SL"
+        Me.GpqqTaxRate.DataPropertyName = "ShareCount"
         Me.GpqqTaxRate.HeaderText = "税率"
         Me.GpqqTaxRate.MaxInputLength = 19
         Me.GpqqTaxRate.Name = "gpqq_sl"
@@ -1983,7 +1983,7 @@ Partial Class IncomesInpForm
         '
         'GpqqQuickDeduction
         '
-        Me.GpqqQuickDeduction.DataPropertyName = "SSKCS"
+        Me.GpqqQuickDeduction.DataPropertyName = "DeductibleAmount"
         Me.GpqqQuickDeduction.HeaderText = "速算扣除数"
         Me.GpqqQuickDeduction.MaxInputLength = 19
         Me.GpqqQuickDeduction.Name = "gpqq_sskcs"
@@ -1991,7 +1991,7 @@ Partial Class IncomesInpForm
         '
         'GpqqTaxDue
         '
-        Me.GpqqTaxDue.DataPropertyName = "YKJSE"
+        Me.GpqqTaxDue.DataPropertyName = "TaxWithheld"
         Me.GpqqTaxDue.HeaderText = "应扣缴税额"
         Me.GpqqTaxDue.MaxInputLength = 19
         Me.GpqqTaxDue.Name = "gpqq_ykjse"
@@ -1999,7 +1999,7 @@ Partial Class IncomesInpForm
         '
         'GpqqTaxWithheld
         '
-        Me.GpqqTaxWithheld.DataPropertyName = "SJKJSE"
+        Me.GpqqTaxWithheld.DataPropertyName = "TaxPaid"
         Me.GpqqTaxWithheld.HeaderText = "实际扣缴税额"
         Me.GpqqTaxWithheld.MaxInputLength = 19
         Me.GpqqTaxWithheld.Name = "gpqq_sjkjse"
@@ -2007,7 +2007,7 @@ Partial Class IncomesInpForm
         '
         'FgzName
         '
-        Me.FgzName.DataPropertyName = "XM"
+        Me.FgzName.DataPropertyName = "PersonName"
         Me.FgzName.HeaderText = "姓名"
         Me.FgzName.MaxInputLength = 40
         Me.FgzName.Name = "fgz_xm"
@@ -2015,14 +2015,14 @@ Partial Class IncomesInpForm
         '
         'FgzIdType
         '
-        Me.FgzIdType.DataPropertyName = "ZJLX"
+        Me.FgzIdType.DataPropertyName = "IdType"
         Me.FgzIdType.HeaderText = "证件类型"
         Me.FgzIdType.Name = "fgz_zjlx"
         Me.FgzIdType.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'FgzIdNumber
         '
-        Me.FgzIdNumber.DataPropertyName = "ZJHM"
+        Me.FgzIdNumber.DataPropertyName = "IdNumber"
         Me.FgzIdNumber.HeaderText = "证件号码"
         Me.FgzIdNumber.MaxInputLength = 100
         Me.FgzIdNumber.Name = "fgz_zjhm"
@@ -2030,7 +2030,7 @@ Partial Class IncomesInpForm
         '
         'FgzEmployer
         '
-        Me.FgzEmployer.DataPropertyName = "GZDW"
+        Me.FgzEmployer.DataPropertyName = "Employer"
         Me.FgzEmployer.HeaderText = "工作单位"
         Me.FgzEmployer.MaxInputLength = 100
         Me.FgzEmployer.Name = "fgz_gzdw"
@@ -2039,21 +2039,21 @@ Partial Class IncomesInpForm
         '
         'FgzIncomeItem
         '
-        Me.FgzIncomeItem.DataPropertyName = "SDXM"
+        Me.FgzIncomeItem.DataPropertyName = "IncomeItem"
         Me.FgzIncomeItem.HeaderText = "所得项目"
         Me.FgzIncomeItem.Name = "fgz_sdxm"
         Me.FgzIncomeItem.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'FgzItemDetail
         '
-        Me.FgzItemDetail.DataPropertyName = "XMMX"
+        Me.FgzItemDetail.DataPropertyName = "IncomeDetailItem"
         Me.FgzItemDetail.HeaderText = "明细项目"
         Me.FgzItemDetail.Name = "fgz_xmmx"
         Me.FgzItemDetail.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'FgzIncome
         '
-        Me.FgzIncome.DataPropertyName = "SRE"
+        Me.FgzIncome.DataPropertyName = "IncomeAmount"
         Me.FgzIncome.HeaderText = "收入额"
         Me.FgzIncome.MaxInputLength = 19
         Me.FgzIncome.Name = "fgz_sre"
@@ -2061,7 +2061,7 @@ Partial Class IncomesInpForm
         '
         'FgzDeductionNote
         '
-        Me.FgzDeductionNote.DataPropertyName = "KCBZ"
+        Me.FgzDeductionNote.DataPropertyName = "DeductionBase"
         Me.FgzDeductionNote.HeaderText = "法定扣除标准"
         Me.FgzDeductionNote.MaxInputLength = 19
         Me.FgzDeductionNote.Name = "fgz_kcbz"
@@ -2069,7 +2069,7 @@ Partial Class IncomesInpForm
         '
         'FgzEffectiveWithholding
         '
-        Me.FgzEffectiveWithholding.DataPropertyName = "YXKCSF"
+        Me.FgzEffectiveWithholding.DataPropertyName = "DeductibleTax"
         Me.FgzEffectiveWithholding.HeaderText = "允许扣除的税费"
         Me.FgzEffectiveWithholding.MaxInputLength = 19
         Me.FgzEffectiveWithholding.Name = "fgz_yxkcsf"
@@ -2077,7 +2077,7 @@ Partial Class IncomesInpForm
         '
         'FgzSpecialDeductionTotal
         '
-        Me.FgzSpecialDeductionTotal.DataPropertyName = "GYXJZE"
+        Me.FgzSpecialDeductionTotal.DataPropertyName = "AllowedDonation"
         Me.FgzSpecialDeductionTotal.HeaderText = "通过非赢利性机构/国家机关的公益性捐赠额"
         Me.FgzSpecialDeductionTotal.MaxInputLength = 19
         Me.FgzSpecialDeductionTotal.Name = "fgz_gyxjze"
@@ -2093,7 +2093,7 @@ Partial Class IncomesInpForm
         '
         'FgzTaxRate
         '
-        Me.FgzTaxRate.DataPropertyName = "SL"
+        Me.FgzTaxRate.DataPropertyName = "TaxRate"
         Me.FgzTaxRate.HeaderText = "税率"
         Me.FgzTaxRate.MaxInputLength = 19
         Me.FgzTaxRate.Name = "fgz_sl"
@@ -2102,7 +2102,7 @@ Partial Class IncomesInpForm
         '
         'FgzQuickDeduction
         '
-        Me.FgzQuickDeduction.DataPropertyName = "SSKCS"
+        Me.FgzQuickDeduction.DataPropertyName = "QuickDeductionAmount"
         Me.FgzQuickDeduction.HeaderText = "速算扣除数"
         Me.FgzQuickDeduction.MaxInputLength = 19
         Me.FgzQuickDeduction.Name = "fgz_sskcs"
@@ -2111,7 +2111,7 @@ Partial Class IncomesInpForm
         '
         'FgzTaxDue
         '
-        Me.FgzTaxDue.DataPropertyName = "YKJSE"
+        Me.FgzTaxDue.DataPropertyName = "WithheldTax"
         Me.FgzTaxDue.HeaderText = "应扣缴税额"
         Me.FgzTaxDue.MaxInputLength = 19
         Me.FgzTaxDue.Name = "fgz_ykjse"
@@ -2120,7 +2120,7 @@ Partial Class IncomesInpForm
         '
         'FgzExemptionAmount
         '
-        Me.FgzExemptionAmount.DataPropertyName = "PZJMSE"
+        Me.FgzExemptionAmount.DataPropertyName = "ExemptedTax"
         Me.FgzExemptionAmount.HeaderText = "批准减免税额"
         Me.FgzExemptionAmount.MaxInputLength = 19
         Me.FgzExemptionAmount.Name = "fgz_pzjmse"
@@ -2128,7 +2128,7 @@ Partial Class IncomesInpForm
         '
         'FgzTaxWithheld
         '
-        Me.FgzTaxWithheld.DataPropertyName = "SJKJSE"
+        Me.FgzTaxWithheld.DataPropertyName = "ActualWithheldTax"
         Me.FgzTaxWithheld.HeaderText = "实际扣缴税额"
         Me.FgzTaxWithheld.MaxInputLength = 19
         Me.FgzTaxWithheld.Name = "fgz_sjkjse"
@@ -2137,7 +2137,7 @@ Partial Class IncomesInpForm
         '
         'WjName
         '
-        Me.WjName.DataPropertyName = "XM"
+        Me.WjName.DataPropertyName = "PersonName"
         Me.WjName.HeaderText = "姓名"
         Me.WjName.MaxInputLength = 40
         Me.WjName.Name = "wj_xm"
@@ -2145,14 +2145,14 @@ Partial Class IncomesInpForm
         '
         'WjIdType
         '
-        Me.WjIdType.DataPropertyName = "ZJLX"
+        Me.WjIdType.DataPropertyName = "IdType"
         Me.WjIdType.HeaderText = "证件类型"
         Me.WjIdType.Name = "wj_zjlx"
         Me.WjIdType.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'WjIdNumber
         '
-        Me.WjIdNumber.DataPropertyName = "ZJHM"
+        Me.WjIdNumber.DataPropertyName = "IdNumber"
         Me.WjIdNumber.HeaderText = "证件号码"
         Me.WjIdNumber.MaxInputLength = 100
         Me.WjIdNumber.Name = "wj_zjhm"
@@ -2160,13 +2160,13 @@ Partial Class IncomesInpForm
         '
         'WjIsForeignNational
         '
-        Me.WjIsForeignNational.DataPropertyName = "SFMWN"
+        Me.WjIsForeignNational.DataPropertyName = "StayStatus"
         Me.WjIsForeignNational.HeaderText = "是否在华居住满五年"
         Me.WjIsForeignNational.Name = "wj_sfmwn"
         '
         'WjCurrentYearDays
         '
-        Me.WjCurrentYearDays.DataPropertyName = "BNYJZHTS"
+        Me.WjCurrentYearDays.DataPropertyName = "DaysInChinaThisYear"
         Me.WjCurrentYearDays.HeaderText = "本年预计在华居住天数"
         Me.WjCurrentYearDays.MaxInputLength = 100
         Me.WjCurrentYearDays.Name = "wj_bnyjzhts"
@@ -2174,7 +2174,7 @@ Partial Class IncomesInpForm
         '
         'WjMonthArrivalDays
         '
-        Me.WjMonthArrivalDays.DataPropertyName = "BNYJJZTS"
+        Me.WjMonthArrivalDays.DataPropertyName = "DaysLivedThisYear"
         Me.WjMonthArrivalDays.HeaderText = "本年在华累计居住天数"
         Me.WjMonthArrivalDays.MaxInputLength = 100
         Me.WjMonthArrivalDays.Name = "wj_byyjjzts"
@@ -2182,7 +2182,7 @@ Partial Class IncomesInpForm
         '
         'WjMonthWorkDays
         '
-        Me.WjMonthWorkDays.DataPropertyName = "BYZHGZTS"
+        Me.WjMonthWorkDays.DataPropertyName = "DaysWorkedInChina"
         Me.WjMonthWorkDays.HeaderText = "本月在华工作天数"
         Me.WjMonthWorkDays.MaxInputLength = 100
         Me.WjMonthWorkDays.Name = "wj_byzhgzts"
@@ -2190,7 +2190,7 @@ Partial Class IncomesInpForm
         '
         'WjPriorYearDays
         '
-        Me.WjPriorYearDays.DataPropertyName = "YCLJZCTS"
+        Me.WjPriorYearDays.DataPropertyName = "DaysPriorCumulative"
         Me.WjPriorYearDays.HeaderText = "一次离境最长天数"
         Me.WjPriorYearDays.MaxInputLength = 100
         Me.WjPriorYearDays.Name = "wj_ycljzcts"
@@ -2198,21 +2198,21 @@ Partial Class IncomesInpForm
         '
         'WjIncomeItem
         '
-        Me.WjIncomeItem.DataPropertyName = "SDXM"
+        Me.WjIncomeItem.DataPropertyName = "IncomeItem"
         Me.WjIncomeItem.HeaderText = "所得项目"
         Me.WjIncomeItem.Name = "wj_sdxm"
         Me.WjIncomeItem.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'WjIncomeDetail
         '
-        Me.WjIncomeDetail.DataPropertyName = "SDMX"
+        Me.WjIncomeDetail.DataPropertyName = "IncomeDetailCode"
         Me.WjIncomeDetail.HeaderText = "明细项目"
         Me.WjIncomeDetail.Name = "wj_sdmx"
         Me.WjIncomeDetail.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
         'WjIncomeSource
         '
-        Me.WjIncomeSource.DataPropertyName = "SDLYD"
+        Me.WjIncomeSource.DataPropertyName = "IncomeSourceRegion"
         Me.WjIncomeSource.HeaderText = "所得来源地"
         Me.WjIncomeSource.Items.AddRange(New Object() {"境内", "境外"})
         Me.WjIncomeSource.Name = "wj_sdlyd"
@@ -2220,7 +2220,7 @@ Partial Class IncomesInpForm
         '
         'WjDomesticPaidTotal
         '
-        Me.WjDomesticPaidTotal.DataPropertyName = "JNZFHJ"
+        Me.WjDomesticPaidTotal.DataPropertyName = "DomesticPaidTotal"
         Me.WjDomesticPaidTotal.HeaderText = "境内企业支付人民币合计"
         Me.WjDomesticPaidTotal.MaxInputLength = 19
         Me.WjDomesticPaidTotal.Name = "wj_jnzfhj"
@@ -2228,7 +2228,7 @@ Partial Class IncomesInpForm
         '
         'WjForeignPaidTotal
         '
-        Me.WjForeignPaidTotal.DataPropertyName = "JWZFHJ"
+        Me.WjForeignPaidTotal.DataPropertyName = "OverseasPaidTotal"
         Me.WjForeignPaidTotal.HeaderText = "境外企业支付人民币合计"
         Me.WjForeignPaidTotal.MaxInputLength = 19
         Me.WjForeignPaidTotal.Name = "wj_jwzfhj"
@@ -2236,7 +2236,7 @@ Partial Class IncomesInpForm
         '
         'WjDomesticInsuranceTotal
         '
-        Me.WjDomesticInsuranceTotal.DataPropertyName = "JNYSBHJ"
+        Me.WjDomesticInsuranceTotal.DataPropertyName = "DomesticTaxableTotal"
         Me.WjDomesticInsuranceTotal.HeaderText = "境内企业支付人民币合计"
         Me.WjDomesticInsuranceTotal.MaxInputLength = 19
         Me.WjDomesticInsuranceTotal.Name = "wj_jnysbhj"
@@ -2244,7 +2244,7 @@ Partial Class IncomesInpForm
         '
         'WjForeignInsuranceTotal
         '
-        Me.WjForeignInsuranceTotal.DataPropertyName = "JWYSBHJ"
+        Me.WjForeignInsuranceTotal.DataPropertyName = "OverseasTaxableTotal"
         Me.WjForeignInsuranceTotal.HeaderText = "境外企业支付人民币合计"
         Me.WjForeignInsuranceTotal.MaxInputLength = 19
         Me.WjForeignInsuranceTotal.Name = "wj_jwysbhj"
@@ -2252,7 +2252,7 @@ Partial Class IncomesInpForm
         '
         'WjDomesticSupplementaryInsurance
         '
-        Me.WjDomesticSupplementaryInsurance.DataPropertyName = "JNBCSBHJ"
+        Me.WjDomesticSupplementaryInsurance.DataPropertyName = "DomesticSupplementaryInsuranceTotal"
         Me.WjDomesticSupplementaryInsurance.HeaderText = "境内企业支付人民币合计"
         Me.WjDomesticSupplementaryInsurance.MaxInputLength = 19
         Me.WjDomesticSupplementaryInsurance.Name = "wj_jnbcsbhj"
@@ -2260,7 +2260,7 @@ Partial Class IncomesInpForm
         '
         'WjForeignSupplementaryInsurance
         '
-        Me.WjForeignSupplementaryInsurance.DataPropertyName = "JWBCSBHJ"
+        Me.WjForeignSupplementaryInsurance.DataPropertyName = "OverseasSupplementaryInsuranceTotal"
         Me.WjForeignSupplementaryInsurance.HeaderText = "境外企业支付人民币合计"
         Me.WjForeignSupplementaryInsurance.MaxInputLength = 19
         Me.WjForeignSupplementaryInsurance.Name = "wj_jwbcsbhj"
@@ -2268,7 +2268,7 @@ Partial Class IncomesInpForm
         '
         'WjInsuranceAndFund
         '
-        Me.WjInsuranceAndFund.DataPropertyName = "SBJJ"
+        Me.WjInsuranceAndFund.DataPropertyName = "SocialInsurance"
         Me.WjInsuranceAndFund.HeaderText = "社保基金"
         Me.WjInsuranceAndFund.MaxInputLength = 19
         Me.WjInsuranceAndFund.Name = "wj_sbjj"
@@ -2276,7 +2276,7 @@ Partial Class IncomesInpForm
         '
         'WjHousingFund
         '
-        Me.WjHousingFund.DataPropertyName = "ZFGJJ"
+        Me.WjHousingFund.DataPropertyName = "HousingFund"
         Me.WjHousingFund.HeaderText = "住房公积金"
         Me.WjHousingFund.MaxInputLength = 19
         Me.WjHousingFund.Name = "wj_zfgjj"
@@ -2284,7 +2284,7 @@ Partial Class IncomesInpForm
         '
         'WjOtherDeductionItem
         '
-        Me.WjOtherDeductionItem.DataPropertyName = "QTKCXM"
+        Me.WjOtherDeductionItem.DataPropertyName = "OtherDeductionItem"
         Me.WjOtherDeductionItem.HeaderText = "其它"
         Me.WjOtherDeductionItem.MaxInputLength = 19
         Me.WjOtherDeductionItem.Name = "wj_qtkcxm"
@@ -2292,7 +2292,7 @@ Partial Class IncomesInpForm
         '
         'WjEffectiveDeductionBalance
         '
-        Me.WjEffectiveDeductionBalance.DataPropertyName = "YXKCFYE"
+        Me.WjEffectiveDeductionBalance.DataPropertyName = "EffectiveDeductionBalance"
         Me.WjEffectiveDeductionBalance.HeaderText = "允许扣除的费用额"
         Me.WjEffectiveDeductionBalance.MaxInputLength = 19
         Me.WjEffectiveDeductionBalance.Name = "wj_yxkcfye"
@@ -2300,7 +2300,7 @@ Partial Class IncomesInpForm
         '
         'WjDeductionNote
         '
-        Me.WjDeductionNote.DataPropertyName = "FDKCBZ"
+        Me.WjDeductionNote.DataPropertyName = "DeductionFlag"
         Me.WjDeductionNote.HeaderText = "法定减除费用额"
         Me.WjDeductionNote.MaxInputLength = 19
         Me.WjDeductionNote.Name = "wj_fdkcbz"
@@ -2309,7 +2309,7 @@ Partial Class IncomesInpForm
         '
         'WjSpecialDeductionTotal
         '
-        Me.WjSpecialDeductionTotal.DataPropertyName = "_ZYKCJZE"
+        Me.WjSpecialDeductionTotal.DataPropertyName = "SpecialDeductionBase"
         Me.WjSpecialDeductionTotal.HeaderText = "准予扣除的捐赠额"
         Me.WjSpecialDeductionTotal.MaxInputLength = 19
         Me.WjSpecialDeductionTotal.Name = "wj_zykcjze"
@@ -2317,7 +2317,7 @@ Partial Class IncomesInpForm
         '
         'WjDeductionMethod
         '
-        Me.WjDeductionMethod.DataPropertyName = "FDFS"
+        Me.WjDeductionMethod.DataPropertyName = "ApportionMethod"
         Me.WjDeductionMethod.HeaderText = "税款负担方式"
         Me.WjDeductionMethod.Items.AddRange(New Object() {"纳税人自行负担", "雇主比例负担", "雇主全额负担", "雇主定额负担"})
         Me.WjDeductionMethod.Name = "wj_fdfs"
@@ -2325,7 +2325,7 @@ Partial Class IncomesInpForm
         '
         'WjTaxReductionRate
         '
-        Me.WjTaxReductionRate.DataPropertyName = "GZFDBL"
+        Me.WjTaxReductionRate.DataPropertyName = "SalarySharingRatio"
         Me.WjTaxReductionRate.HeaderText = "雇主负担比例"
         Me.WjTaxReductionRate.MaxInputLength = 19
         Me.WjTaxReductionRate.Name = "wj_gzfdbl"
@@ -2333,7 +2333,7 @@ Partial Class IncomesInpForm
         '
         'WjTaxReductionAmount
         '
-        Me.WjTaxReductionAmount.DataPropertyName = "GZFDSE"
+        Me.WjTaxReductionAmount.DataPropertyName = "SalarySharedTax"
         Me.WjTaxReductionAmount.HeaderText = "雇主负担税额"
         Me.WjTaxReductionAmount.MaxInputLength = 19
         Me.WjTaxReductionAmount.Name = "wj_gzfdse"
@@ -2349,7 +2349,7 @@ Partial Class IncomesInpForm
         '
         'WjTaxRate
         '
-        Me.WjTaxRate.DataPropertyName = "SL"
+        Me.WjTaxRate.DataPropertyName = "TaxRate"
         Me.WjTaxRate.HeaderText = "税率"
         Me.WjTaxRate.MaxInputLength = 19
         Me.WjTaxRate.Name = "wj_sl"
@@ -2358,7 +2358,7 @@ Partial Class IncomesInpForm
         '
         'WjQuickDeduction
         '
-        Me.WjQuickDeduction.DataPropertyName = "SSKCS"
+        Me.WjQuickDeduction.DataPropertyName = "QuickDeduction"
         Me.WjQuickDeduction.HeaderText = "速算扣除数"
         Me.WjQuickDeduction.MaxInputLength = 19
         Me.WjQuickDeduction.Name = "wj_sskcs"
@@ -2367,7 +2367,7 @@ Partial Class IncomesInpForm
         '
         'WjTaxDue
         '
-        Me.WjTaxDue.DataPropertyName = "YKJSE"
+        Me.WjTaxDue.DataPropertyName = "WithholdingTax"
         Me.WjTaxDue.HeaderText = "应扣缴税额"
         Me.WjTaxDue.MaxInputLength = 19
         Me.WjTaxDue.Name = "wj_ykjse"
@@ -2376,7 +2376,7 @@ Partial Class IncomesInpForm
         '
         'WjExemptionAmount
         '
-        Me.WjExemptionAmount.DataPropertyName = "PZJME"
+        Me.WjExemptionAmount.DataPropertyName = "ReliefAmount"
         Me.WjExemptionAmount.HeaderText = "批准减免税额"
         Me.WjExemptionAmount.MaxInputLength = 19
         Me.WjExemptionAmount.Name = "wj_pzjme"
@@ -2384,7 +2384,7 @@ Partial Class IncomesInpForm
         '
         'WjDeductibleAmount
         '
-        Me.WjDeductibleAmount.DataPropertyName = "KDJSE"
+        Me.WjDeductibleAmount.DataPropertyName = "DeductibleAmount"
         Me.WjDeductibleAmount.HeaderText = "可抵缴税额"
         Me.WjDeductibleAmount.MaxInputLength = 19
         Me.WjDeductibleAmount.Name = "wj_kdjse"
@@ -2392,7 +2392,7 @@ Partial Class IncomesInpForm
         '
         'WjTaxWithheld
         '
-        Me.WjTaxWithheld.DataPropertyName = "SJKJE"
+        Me.WjTaxWithheld.DataPropertyName = "ActualWithholding"
         Me.WjTaxWithheld.HeaderText = "实际扣缴税额"
         Me.WjTaxWithheld.MaxInputLength = 19
         Me.WjTaxWithheld.Name = "wj_sjkje"

@@ -44,12 +44,18 @@ Public Class MainForm
         ls_frm4.FormBorderStyle = Windows.Forms.FormBorderStyle.None
         ls_frm4.Dock = DockStyle.Fill
         ls_frm4.Show()
-
-        ls_frm4.TopLevel = False
-        ls_frm4.Parent = Me.TabPage3
-        ls_frm4.FormBorderStyle = Windows.Forms.FormBorderStyle.None
-        ls_frm4.Dock = DockStyle.Fill
-        ls_frm4.Show()
+        'F个税录入
+        ls_frm5.TopLevel = False
+        ls_frm5.Parent = Me.TabPage4
+        ls_frm5.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+        ls_frm5.Dock = DockStyle.Fill
+        ls_frm5.Show()
+        'F个税往期查询
+        ls_frm6.TopLevel = False
+        ls_frm6.Parent = Me.TabPage5
+        ls_frm6.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+        ls_frm6.Dock = DockStyle.Fill
+        ls_frm6.Show()
 
 
     End Sub

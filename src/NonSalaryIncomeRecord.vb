@@ -136,7 +136,7 @@ Public Class NonSalaryIncomeRecord
                             CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SRE = value
         End Set
     End Property
@@ -150,7 +150,7 @@ Public Class NonSalaryIncomeRecord
                             CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _KCBZ = value
         End Set
     End Property
@@ -164,7 +164,7 @@ Public Class NonSalaryIncomeRecord
                             CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YXKCSF = value
         End Set
     End Property
@@ -178,7 +178,7 @@ Public Class NonSalaryIncomeRecord
                             CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _GYXJZE = value
         End Set
     End Property
@@ -192,7 +192,7 @@ Public Class NonSalaryIncomeRecord
                             CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YNSSDE = value
             setSlSskcs()
         End Set
@@ -207,7 +207,7 @@ Public Class NonSalaryIncomeRecord
                             CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.0######")
+            value = Format(Val(value), "0.0######")
             _SL = value
         End Set
     End Property
@@ -221,7 +221,7 @@ Public Class NonSalaryIncomeRecord
                             CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SSKCS = value
         End Set
     End Property
@@ -235,7 +235,7 @@ Public Class NonSalaryIncomeRecord
                             CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YKJSE = value
         End Set
     End Property
@@ -249,7 +249,7 @@ Public Class NonSalaryIncomeRecord
                             CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _PZJMSE = value
         End Set
     End Property
@@ -263,7 +263,7 @@ Public Class NonSalaryIncomeRecord
                             CommonData.chkPosNum(value)) Then
                 Exit Property
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SJKJSE = value
         End Set
     End Property
@@ -325,14 +325,13 @@ Public Class NonSalaryIncomeRecord
         End If
 
         Dim ry As Collection = _staffs(tmpkey)
-        Dim ryjbInfo As New Collection
+        Dim ryjbInfo As New ArrayList
 
         If (ry.Contains("basicInfo")) Then
             ryjbInfo = ry("basicInfo")
 
-            ' Employer comes from item 20 of the person's basicInfo collection, which is indexed
-            ' from 1.
-            _GZDW = ryjbInfo(20)
+            ' Employer comes from item 18 (工作单位) of the person's basicInfo list.
+            _GZDW = ryjbInfo(18)
         End If
 
     End Sub
@@ -406,7 +405,7 @@ Public Class NonSalaryIncomeRecord
                 CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM & "，姓名为" _
                            & _XM & "的人员在员工信息表中不存在】")
                 hasErr = True
-                cRet = False
+                Return False
             End If
         End If
 
@@ -418,7 +417,7 @@ Public Class NonSalaryIncomeRecord
         End If
 
         ''1人之下所缴唯一
-        If Not ryIncome.Contains(_XMMX) Then
+        If ryIncome.Contains(_XMMX) Then
             CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM &
                               "，姓名为" _
                            & _XM & "的人员明细项目存在重复】")
@@ -431,6 +430,8 @@ Public Class NonSalaryIncomeRecord
 
     ''保存人员相关信息 
     Public Sub saveInfo()
+        '空行跳过，同 checkData（空行没有明细代码作键）
+        If "".Equals(_XM) And "".Equals(_ZJHM) Or _XM Is Nothing And _ZJHM Is Nothing Then Return
         '--保存收入明细表
         Dim KinOfSj As New Collection
 

@@ -96,7 +96,7 @@ Public Class SalesPackageWageRecord
             ' A value that fails the check is dropped and the previous value stays, with no
             ' message shown. The same holds for every amount setter below.
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _CBF = value
         End Set
     End Property
@@ -115,7 +115,7 @@ Public Class SalesPackageWageRecord
         End Get
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _DYCBF = value
         End Set
     End Property
@@ -125,7 +125,7 @@ Public Class SalesPackageWageRecord
         End Get
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             ' This must run before the field is overwritten, because the old value is what gets
             ' subtracted. The same order holds in the other four insurance setters.
             setMssre(value, _JBYLJ)
@@ -138,7 +138,7 @@ Public Class SalesPackageWageRecord
         End Get
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             setMssre(value, _YLBXJ)
             _YLBXJ = value
         End Set
@@ -149,7 +149,7 @@ Public Class SalesPackageWageRecord
         End Get
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             setMssre(value, _SYBXJ)
             _SYBXJ = value
         End Set
@@ -160,7 +160,7 @@ Public Class SalesPackageWageRecord
         End Get
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             setMssre(value, _GSBXJ)
             _GSBXJ = value
         End Set
@@ -171,7 +171,7 @@ Public Class SalesPackageWageRecord
         End Get
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             setMssre(value, _ZFGJJ)
             _ZFGJJ = value
         End Set
@@ -182,7 +182,7 @@ Public Class SalesPackageWageRecord
         End Get
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _GYXJZE = value
         End Set
     End Property
@@ -192,7 +192,7 @@ Public Class SalesPackageWageRecord
         End Get
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _KCBZ = value
         End Set
     End Property
@@ -202,7 +202,7 @@ Public Class SalesPackageWageRecord
         End Get
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YNSSDE = value
         End Set
     End Property
@@ -213,7 +213,7 @@ Public Class SalesPackageWageRecord
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
             ' The rate keeps at least one decimal place and up to seven.
-            value = Format(value, "0.0######")
+            value = Format(Val(value), "0.0######")
             _SL = value
         End Set
     End Property
@@ -223,7 +223,7 @@ Public Class SalesPackageWageRecord
         End Get
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SSKCS = value
         End Set
     End Property
@@ -233,7 +233,7 @@ Public Class SalesPackageWageRecord
         End Get
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YKJSE = value
         End Set
     End Property
@@ -243,7 +243,7 @@ Public Class SalesPackageWageRecord
         End Get
         Set(ByVal value As String)
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SJKJSE = value
         End Set
     End Property
@@ -343,7 +343,7 @@ Public Class SalesPackageWageRecord
             '无此人或者存在重复
             CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM & "，姓名为" & _XM & "的人员在员工信息表中不存在】")
             CommonData.hasErr = True
-            bbb = False
+            Return False
         End If
         Dim staff As Object = CommonData._staffs(key)
         '本类型下的员工信息
@@ -403,7 +403,7 @@ Public Class SalesPackageWageRecord
         inCol.Add(_YKJSE, "YKJSE")
         inCol.Add("0.00", "PZJMSE")
         inCol.Add(_SJKJSE, "SJKJSE")
-        inCol.Add("9", "bbz")
+        inCol.Add("09", "bbz")
 
         '存放员工数据的第一维集合
         Dim staff As New Collection

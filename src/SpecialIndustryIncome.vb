@@ -95,7 +95,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YJSRHZ = value
             setYjqjYnsdhz()
         End Set
@@ -109,7 +109,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YJBZSHZ = value
             setYjqjYnsdhz()
         End Set
@@ -123,7 +123,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YJKCJZHZ = value
             setYjqjYnsdhz()
         End Set
@@ -141,7 +141,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YJYNSSDEHZ = value
         End Set
     End Property
@@ -154,7 +154,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _KCBZ = value
         End Set
     End Property
@@ -167,7 +167,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SYSLJS = value
         End Set
     End Property
@@ -180,7 +180,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SL = value
         End Set
     End Property
@@ -193,7 +193,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SSKCS = value
         End Set
     End Property
@@ -206,7 +206,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _QNYNSE = value
         End Set
     End Property
@@ -219,7 +219,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _QNYJSE = value
             ' The tax paid only changes the difference and the amount withheld. The rate and tax
             ' due stay as they are.
@@ -235,7 +235,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YKJSE = value
         End Set
     End Property
@@ -248,7 +248,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _PZJMSE = value
             setSjkjse()
         End Set
@@ -262,7 +262,7 @@ Public Class SpecialIndustryIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SJKJSE = value
         End Set
     End Property

@@ -174,6 +174,10 @@ Public Class StaffsInpForm
         Next
 
         dgv_wjry.DataSource = wjryLst_tmp
+        For Each g As DataGridView In {dgv_fwjry, dgv_wjry}
+            AddHandler g.CellEndEdit, AddressOf IncomesInpForm.cmb_CellEndEdit
+            AddHandler g.CellFormatting, AddressOf IncomesInpForm.cmb_CellFormatting
+        Next
 
         ' Read-only mode stops here: no delete column and no click handlers, and isSave stays
         ' False so the Paint handlers skip FWJCZ and WJCZ.
@@ -204,16 +208,11 @@ Public Class StaffsInpForm
         isSave = True
     End Sub
     Private Sub btn_fwjry_clr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_fwj_clr.Click
-        CommonData.fwjryLst.Clear()
-        ' Empties the stored list and rebinds the grid to a new empty list.
-        CommonData.fwjryLst = New BindingList(Of GsfwjInfo)
-        dgv_fwjry.DataSource = CommonData.fwjryLst
+        fwjryLst_tmp.Clear()
         dgv_fwjry.Refresh()
     End Sub
     Private Sub btn_wjry_clr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_wj_clr.Click
-        CommonData.wjryLst.Clear()
-        CommonData.wjryLst = New BindingList(Of GsWjryInfo)
-        dgv_wjry.DataSource = CommonData.wjryLst
+        wjryLst_tmp.Clear()
         dgv_wjry.Refresh()
 
     End Sub
@@ -239,8 +238,8 @@ Public Class StaffsInpForm
 
         If (0 = e.ColumnIndex) Then
             ' The row is removed only when isDel returns True.
-            If CommonData.fwjryLst(e.RowIndex).isDel() Then
-                dgv_fwjry.Rows.Remove(dgv_fwjry.Rows(e.RowIndex))
+            If fwjryLst_tmp(e.RowIndex).isDel() Then
+                fwjryLst_tmp.RemoveAt(e.RowIndex)
             End If
 
         End If
@@ -250,8 +249,8 @@ Public Class StaffsInpForm
         If (e.RowIndex = -1) Then Return
 
         If (0 = e.ColumnIndex) Then
-            If CommonData.wjryLst(e.RowIndex).isDel() Then
-                dgv_wjry.Rows.Remove(dgv_wjry.Rows(e.RowIndex))
+            If wjryLst_tmp(e.RowIndex).isDel() Then
+                wjryLst_tmp.RemoveAt(e.RowIndex)
             End If
 
         End If

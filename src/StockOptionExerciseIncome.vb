@@ -74,7 +74,7 @@ Public Class StockOptionExerciseIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             Me._XQSR = value
         End Set
     End Property
@@ -87,7 +87,7 @@ Public Class StockOptionExerciseIncome
 			If "".Equals(CommonData.chkPosInteger(value)) Then
 				Return
 			End If
-			value = Format(value, "0.00")
+			value = Format(Val(value), "0.00")
 			Me._GDYFS = value
 		End Set
 	End Property
@@ -100,7 +100,7 @@ Public Class StockOptionExerciseIncome
 			If "".Equals(CommonData.chkPosNum(value)) Then
 				Return
 			End If
-			value = Format(value, "0.00")
+			value = Format(Val(value), "0.00")
 			Me._YNSSDE = value
 		End Set
 	End Property
@@ -113,7 +113,7 @@ Public Class StockOptionExerciseIncome
 			If "".Equals(CommonData.chkPosNum(value)) Then
 				Return
 			End If
-            value = Format(value, "0.0######")
+            value = Format(Val(value), "0.0######")
             Me._SL = value
 		End Set
 	End Property
@@ -126,7 +126,7 @@ Public Class StockOptionExerciseIncome
 			If "".Equals(CommonData.chkPosNum(value)) Then
 				Return
 			End If
-			value = Format(value, "0.00")
+			value = Format(Val(value), "0.00")
 			Me._SSKCS = value
 		End Set
 	End Property
@@ -140,7 +140,7 @@ Public Class StockOptionExerciseIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             Me._YKJSE = value
         End Set
     End Property
@@ -153,7 +153,7 @@ Public Class StockOptionExerciseIncome
             If "".Equals(CommonData.chkPosNum(value)) Then
                 Return
             End If
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             Me._SJKJSE = value
         End Set
     End Property
@@ -249,7 +249,7 @@ Public Class StockOptionExerciseIncome
             Else
                 CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & Me._ZJHM & "，姓名为" & Me._XM & "的人员在员工信息表中不存在】")
                 CommonData.hasErr = True
-                blnf = False
+                Return False
             End If
         End If
 

@@ -103,8 +103,9 @@ Public Class TerminationCompensationRecord
 
             ' Accepted amounts are stored as text with two decimals. The getters always return
             ' strings.
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YCXBC = value
+            setBcsd()
         End Set
     End Property
 
@@ -117,7 +118,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             setMssre(value, _SNPJGZ)
             _SNPJGZ = value
         End Set
@@ -132,7 +133,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             setMssre(value, _SJJNYL)
             _SJJNYL = value
         End Set
@@ -147,7 +148,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             setMssre(value, _SJJNYLBX)
             _SJJNYLBX = value
         End Set
@@ -162,7 +163,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             setMssre(value, _SJJNSYBX)
             _SJJNSYBX = value
         End Set
@@ -177,7 +178,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             setMssre(value, _SJJNZFGJJ)
             _SJJNZFGJJ = value
         End Set
@@ -192,7 +193,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _BCSDE = value
         End Set
     End Property
@@ -206,7 +207,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SJGZNX = value
 
             ' Setting the actual years also resets the calculation years and recomputes base,
@@ -224,7 +225,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _CYJSGZNX = value
         End Set
     End Property
@@ -238,7 +239,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _KCBZ = value
         End Set
     End Property
@@ -252,7 +253,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SYSLJS = value
         End Set
     End Property
@@ -268,7 +269,7 @@ Public Class TerminationCompensationRecord
 
             ' Unlike the amounts, the rate keeps at least one decimal and up to seven more, so a
             ' rate is not cut to two places.
-            value = Format(value, "0.0######")
+            value = Format(Val(value), "0.0######")
             _SL = value
         End Set
     End Property
@@ -282,7 +283,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SSKCS = value
         End Set
     End Property
@@ -296,7 +297,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _YKJSE = value
         End Set
     End Property
@@ -310,7 +311,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _PZJMSE = value
         End Set
     End Property
@@ -324,7 +325,7 @@ Public Class TerminationCompensationRecord
                 Exit Property
             End If
 
-            value = Format(value, "0.00")
+            value = Format(Val(value), "0.00")
             _SJKJSE = value
         End Set
     End Property
@@ -339,6 +340,7 @@ Public Class TerminationCompensationRecord
         ' new one added, so setting a field again replaces its share rather than adding it twice.
         ' Example: pension set to 100 and then 150 moves mssre from 0 to 100 to 150.
         mssre = mssre + Val(pNewVal) - Val(pOldVal)
+        setBcsd()
     End Sub
 
     '设置"本次所得额"
@@ -346,6 +348,7 @@ Public Class TerminationCompensationRecord
         ' The amount for this payment is the total compensation minus the exempt total. Example:
         ' 50000 with 5000 exempt gives 45000.00.
         _BCSDE = Format((Val(_YCXBC) - mssre), "0.00")
+        setSysljs()
     End Sub
 
     '设置税应征纳税所得额 = 公司取值的"本次所得额" / 船员计算工资年限"
@@ -381,6 +384,7 @@ Public Class TerminationCompensationRecord
         End If
 
         _YKJSE = tmp.ToString("0.00")
+        setSjkjse()
     End Sub
 
     '设置实际扣缴税额
@@ -462,7 +466,7 @@ Public Class TerminationCompensationRecord
             Else
                 CommonData.errMsg.Add("【" & tabNm & "模板第[" & pId & "]行，证照号码为" & _ZJHM & "，姓名为" & _XM & "的人员在员工信息表中不存在】")
                 CommonData.hasErr = True
-                flag = False
+                Return False
             End If
         End If
 
