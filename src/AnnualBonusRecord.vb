@@ -231,7 +231,8 @@ Public Class AnnualBonusRecord
         setZcgzJfdkcbzCe()
     End Sub
     Private Sub setZcgzJfdkcbzCe()
-        _GZYKCBZCE = Format((Val(_DYZCGZ) - Val(DeductionStandard)), "0.00")
+        ' A zero or positive difference is entered as 0 (the grid header, calc7).
+        _GZYKCBZCE = Format(Math.Min(Val(_DYZCGZ) - Val(DeductionStandard), 0), "0.00")
         setSysljs()
     End Sub
     ''' <summary>

@@ -298,10 +298,11 @@ Public Class AnnuityIncomeRecord
     End Sub
 
     Private Sub setGryjnGrsdsNjfte()
-        ' The share is nonzero only when the other-staff amount exceeds the standard amount. For
-        ' example, 3000 / 6000 * (6000 - 2500) = 1750.00.
+        ' The share is nonzero only when the all-staff total exceeds the standard amount: this
+        ' person's employer part / all-staff total × (all-staff total − standard), as calc12. For
+        ' example, 2000 / 100000 * (100000 - 80000) = 400.00.
         If Val(_QTZGNJZE) > Val(AnnuityStandardAmount) Then
-            _GRNJFTJE = Format((Val(_QTZGNJZE) / Val(_DWJNNJ) * (Val(EmployerAnnuity) - Val(_ABZJFNJZE))), "0.00")
+            _GRNJFTJE = Format((Val(_DWJNNJ) / Val(_QTZGNJZE) * (Val(_QTZGNJZE) - Val(_ABZJFNJZE))), "0.00")
         Else
             _GRNJFTJE = "0.00"
         End If

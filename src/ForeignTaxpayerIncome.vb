@@ -48,8 +48,8 @@ Public Class ForeignTaxpayerIncome
     ''' <summary>
     ''' Running total of SocialInsurance, HousingFund and OtherDeductionItem. Only those three
     ''' setters change it, each adding the new value and subtracting the old. For example, setting
-    ''' 100 and then 150 gives 0+100-0=100, then 100+150-100=150. Values loaded through New(param)
-    ''' or setAllValue do not enter it.
+    ''' 100 and then 150 gives 0+100-0=100, then 100+150-100=150. New(param) sums it from the three
+    ''' fields; setAllValue copies it.
     ''' </summary>
     Private mssre As Double = 0
     Private tabNm As String = "外籍纳税人收入明细"
@@ -96,6 +96,7 @@ Public Class ForeignTaxpayerIncome
         _PZJME = param(31)
         _KDJSE = param(32)
         _SJKJE = param(33)
+        mssre = Val(_SBJJ) + Val(_ZFGJJ) + Val(_QTKCXM)
     End Sub
 
     Public Property PersonName As String
@@ -797,7 +798,7 @@ Public Class ForeignTaxpayerIncome
 
     ''' <summary>
     ''' Copies fields directly, bypassing the setters, so nothing is validated or recalculated.
-    ''' mssre and _isDel are not copied.
+    ''' mssre is copied too; _isDel is not.
     ''' </summary>
     Public Sub setAllValue(ByRef param As ForeignTaxpayerIncome)
         _XM = param._XM
@@ -833,5 +834,6 @@ Public Class ForeignTaxpayerIncome
         _PZJME = param._PZJME
         _KDJSE = param._KDJSE
         _SJKJE = param._SJKJE
+        mssre = param.mssre
     End Sub
 End Class

@@ -17,6 +17,11 @@ Public Class GsInputForm
     '职工收入明细
     Private Sub btn_brw2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_brw2.Click
 
+        ' The income rows look their person (and the annual bonus the wage "0101") up in _staffs and
+        ' _statffWs: fill them from the lists in 导出's order, without its clearInit.
+        For Each r In CommonData.fwjryLst : r.saveInfo() : Next
+        For Each r In CommonData.wjryLst : r.saveInfo() : Next
+        For Each r In CommonData.fwjZcgzLst : r.saveInfo() : Next
         gzmxForm = New IncomesInpForm
         gzmxForm.ShowDialog()
         gzmxForm.Dispose()

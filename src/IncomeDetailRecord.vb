@@ -46,8 +46,8 @@ Public Class IncomeDetailRecord
     End Sub
     ''' <summary>
     ''' param(0) is not read. Positions 1–31 follow the same order as ToString and saveInfo. Values
-    ''' are assigned without going through the setters, so sre and mssre stay 0 and the derived
-    ''' fields are taken as given.
+    ''' are assigned without going through the setters; sre and mssre are summed from them and the
+    ''' derived fields are taken as given.
     ''' </summary>
     Public Sub New(ByVal param() As String)
         _XM = param(1)
@@ -81,6 +81,8 @@ Public Class IncomeDetailRecord
         _PZJMSE = param(29)
         _CZYKE = param(30)
         _SJKJSE = param(31)
+        For i = 4 To 11 : sre = sre + Val(param(i)) : Next
+        For i = 12 To 22 : mssre = mssre + Val(param(i)) : Next
     End Sub
     Public Property PersonName() As String
         Get
@@ -642,10 +644,10 @@ Public Class IncomeDetailRecord
         Else
             tmpI.Add(tmpII, "income")
         End If
-        ' Collection.Add throws on an existing key. Removing the old "0101" first lets a re-save
-        ' replace it.
+        ' Collection.Add throws on an existing key. Removing the old "0101" and its "ERRMSG" first
+        ' lets a re-save replace them.
         If tmpII.Contains("0101") Then
-            tmpII.Remove("0101")
+            tmpII.Remove("0101") : tmpII.Remove("ERRMSG")
         End If
         tmpII.Add(tmp, "0101")
         tmpII.Add("", "ERRMSG")
@@ -737,8 +739,7 @@ Public Class IncomeDetailRecord
         Return td.ToString
     End Function
     ''' <summary>
-    ''' Copies the stored strings only. sre, mssre and _isDel are not copied, so the totals here do
-    ''' not follow the source.
+    ''' Copies the stored strings and the totals sre and mssre. _isDel is not copied.
     ''' </summary>
     Public Sub setAllValue(ByRef param As IncomeDetailRecord)
         _XM = param._XM
@@ -772,5 +773,6 @@ Public Class IncomeDetailRecord
         _PZJMSE = param._PZJMSE
         _CZYKE = param._CZYKE
         _SJKJSE = param._SJKJSE
+        sre = param.sre : mssre = param.mssre
     End Sub
 End Class

@@ -29,6 +29,9 @@ Partial Public Class IncomesInpForm
                     fwjZcgzTmp.setAllValue(FwjZcgzTempList(i))
                     CommonData.fwjZcgzLst.Add(fwjZcgzTmp)
                 Next
+                ' The annual bonus rows read the saved wage from _staffs (GsInputForm.btn_brw2).
+                For Each r In CommonData.fwjryLst : r.saveInfo() : Next
+                For Each r In CommonData.fwjZcgzLst : r.saveInfo() : Next
             Case "btn_wjmx_save"
                 CommonData.wjSrmxLst.Clear()
                 CommonData.wjSrmxLst = New BindingList(Of ForeignTaxpayerIncome)

@@ -28,7 +28,7 @@ Public Class SalesPackageWageRecord
     Private tabNm As String = "实行销售费用大包干人员月工资薪金收入预缴"
     ''' <summary>
     ''' This is the sum of the five insurance and fund fields, kept only through their property
-    ''' setters. The array constructor and setAllValue never change it.
+    ''' setters; the array constructor sums it from them and setAllValue copies it.
     ''' </summary>
     Private mssre As Double = 0.0                   '免税收入额
     Sub New()
@@ -57,6 +57,7 @@ Public Class SalesPackageWageRecord
         _SSKCS = param(16)
         _YKJSE = param(17)
         _SJKJSE = param(18)
+        For i = 7 To 11 : mssre = mssre + Val(param(i)) : Next
     End Sub
     '配置填入属性值
     Public Property PersonName() As String
@@ -512,7 +513,6 @@ Public Class SalesPackageWageRecord
     End Function
     '设置其他类属性为相同值
     Public Sub setAllValue(ByRef param As SalesPackageWageRecord)
-        ' mssre is not copied, so this object keeps its own exempt total.
         _XM = param._XM
         _ZJLX = param._ZJLX
         _ZJHM = param._ZJHM
@@ -531,5 +531,6 @@ Public Class SalesPackageWageRecord
         _SSKCS = param._SSKCS
         _YKJSE = param._YKJSE
         _SJKJSE = param._SJKJSE
+        mssre = param.mssre
     End Sub
 End Class

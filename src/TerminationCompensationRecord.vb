@@ -37,7 +37,7 @@ Public Class TerminationCompensationRecord
 
     ''' <summary>
     ''' Reads param(1) to param(19) and ignores param(0), so the array needs at least 20 elements.
-    ''' The exempt total stays 0 because the fields are set directly.
+    ''' The fields are set directly; the exempt total is summed from positions 5 to 9.
     ''' </summary>
     Public Sub New(ByVal param() As String)
         _XM = param(1)
@@ -59,6 +59,7 @@ Public Class TerminationCompensationRecord
         _YKJSE = param(17)
         _PZJMSE = param(18)
         _SJKJSE = param(19)
+        For i = 5 To 9 : mssre = mssre + Val(param(i)) : Next
     End Sub
 
     Public Property PersonName() As String
@@ -648,8 +649,8 @@ Public Class TerminationCompensationRecord
     End Function
 
     ''' <summary>
-    ''' Copies the nineteen stored fields only. The exempt total and the delete flag of this record
-    ''' stay as they were.
+    ''' Copies the nineteen stored fields and the exempt total. The delete flag of this record
+    ''' stays as it was.
     ''' </summary>
     Public Sub setAllValue(ByRef param As TerminationCompensationRecord)
         _XM = param._XM
@@ -671,6 +672,7 @@ Public Class TerminationCompensationRecord
         _YKJSE = param._YKJSE
         _PZJMSE = param._PZJMSE
         _SJKJSE = param._SJKJSE
+        mssre = param.mssre
     End Sub
 
 End Class

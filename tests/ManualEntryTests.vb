@@ -126,6 +126,61 @@ Public Class ManualEntryTests
         ' Non-wage income other than 劳务报酬: a flat 20 %.
         Dim n As New NonSalaryIncomeRecord With {.IncomeItem = "0600", .IncomeAmount = "10000", .YNSSDE = "8000"}
         Assert.Equal({"10000.00", "0.2", "1600.00", "1600.00"}, {n.IncomeAmount, n.TaxRate, n.WithheldTax, n.ActualWithheldTax})
+        ' 缴费环节年金: the person's 2000 of the all-staff 100000, over the standard 1000000 × 8 %: 2000 / 100000 × 20000.
+        Dim a As New AnnuityIncomeRecord With {.EmployerPriorYearSalary = "1000000", .FixedContributionRate = "0.08", .EmployerAnnuity = "2000", .OtherStaffAnnuity = "100000"}
+        Assert.Equal("400.00", a.PersonalAnnuityShare)
+    End Sub
+
+    <Fact>
+    Public Sub ReportTotalsOfDraftAndSavedRowsFollowTheirFields()
+        ' Rows as readGsTmpFile reads them from the draft, copied as the grids' 保存 does; 导出 writes the report lines.
+        Dim p = Function(l As String) T(l).Split(vbTab)
+        CommonData.fwjryLst.Add(New GsfwjInfo(T(Zhang))) : CommonData.wjryLst.Add(New GsWjryInfo(T(John)))
+        Dim w As New IncomeDetailRecord : w.setAllValue(New IncomeDetailRecord(p("0101|张三|10|" & Id1 & "|8000" & New String("|"c, 8) & "500" & New String("|"c, 20))))
+        Dim fp = p(JohnIncome) : fp(18) = "300"
+        Dim f As New ForeignTaxpayerIncome : f.setAllValue(New ForeignTaxpayerIncome(fp))
+        Dim c As New TerminationCompensationRecord : c.setAllValue(New TerminationCompensationRecord(p("0103|张三|10|" & Id1 & "|300000|150000|100" & New String("|"c, 14))))
+        Dim s As New SalesPackageWageRecord : s.setAllValue(New SalesPackageWageRecord(p("0110|张三|10|" & Id1 & "|||9000|200" & New String("|"c, 12))))
+        CommonData.fwjZcgzLst.Add(w) : CommonData.wjSrmxLst.Add(f) : CommonData.fwjJchtLst.Add(c) : CommonData.fwjDbgryLst.Add(s)
+        Export()
+        Dim rep = Function(st As Collection, k As String) CType(st("report")(k), ArrayList)
+        Dim zs As Collection = CommonData._staffs("张三10" & Id1)
+        ' 收入额 and 免税所得 (items 8 and 9 of the 扣缴报告表 line).
+        Assert.Equal({"8000.00", "500.00"}, {rep(zs, "0101-0100")(8), rep(zs, "0101-0100")(9)})
+        Assert.Equal({"150100.00", "200.00"}, {rep(zs, "0103-0100")(9), rep(zs, "0110-0100")(9)})
+        Assert.Equal("300.00", rep(CommonData._statffWs("约翰20E12345678"), "0106-0100")(9))
+    End Sub
+
+    <Fact>
+    Public Sub IncomeFormKnowsTheEnteredStaffAndTheirWage()
+        ' Staff and a wage from the draft; in 职工收入明细 an annual bonus row, then the wage changed and saved, another.
+        CommonData.fwjryLst.Add(New GsfwjInfo(T(Zhang)))
+        CommonData.fwjZcgzLst.Add(New IncomeDetailRecord(T("0101|张三|10|" & Id1 & "|10000" & New String("|"c, 28)).Split(vbTab)))
+        Dim bonus As New List(Of AnnualBonusRecord)
+        Dim msgs = Ui.Run(Sub()
+                              Dim tm As New Timer With {.Interval = 100}
+                              AddHandler tm.Tick, Sub()
+                                                      Dim g = Application.OpenForms.OfType(Of IncomesInpForm).FirstOrDefault()
+                                                      If g Is Nothing Then Return
+                                                      tm.Stop()
+                                                      bonus.Add(New AnnualBonusRecord With {.PersonName = "张三", .IdType = "10", .IdNumber = Id1, .AnnualBonus = "24000"})
+                                                      IncomesInpForm.FwjZcgzTempList(0).PayableSalary = "3000"
+                                                      g.btn_zcgz_save.PerformClick()
+                                                      bonus.Add(New AnnualBonusRecord With {.PersonName = "张三", .IdType = "10", .IdNumber = Id1, .AnnualBonus = "24000"})
+                                                      g.Close()
+                                                  End Sub
+                              tm.Start()
+                              Using f As New GsInputForm
+                                  f.Show()
+                                  f.btn_brw2.PerformClick()
+                              End Using
+                              tm.Dispose()
+                          End Sub)
+        Assert.Empty(msgs)
+        ' Wage 10000 is over the 3500 deduction: difference 0, 24000 / 12 at 10 % − 105.
+        Assert.Equal({"10000.00", "0.00", "2295.00"}, {bonus(0).MonthlyTaxableSalary, bonus(0).ExcessOverDeduction, bonus(0).TaxPayable})
+        ' Wage 3000: (24000 − 500) / 12 at 10 % − 105.
+        Assert.Equal({"3000.00", "-500.00", "2245.00"}, {bonus(1).MonthlyTaxableSalary, bonus(1).ExcessOverDeduction, bonus(1).TaxPayable})
     End Sub
 
     <Fact>
