@@ -9,7 +9,7 @@ Public Class EnterprisePropertyTaxImport
     Private Shared cn As Connection
     Private Shared oRst As Recordset
     Private Shared lArray As Array
-    Private Shared shtName As String
+    Friend Shared shtName As String
 
     Private Shared cCjjz As Collection '从价计征
     Private Shared cCzjz As Collection

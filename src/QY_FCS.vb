@@ -18,11 +18,12 @@ Public Class QY_FCS
 
     Public Shared Sub getAll()
         Dim rows As New Collection
-        Dim first As Integer = QY_data.errmsg.Count
         Dim czjz As Boolean = False
         Dim sums(9) As Double
         Dim row As Integer = 2
         Dim oRst As Recordset = QY_common.getSheetData(cn, shtName)
+        ' changeStr and equalRlt name their messages after this sheet.
+        EnterprisePropertyTaxImport.shtName = shtName
         Do While Not oRst.EOF
             Dim hc As Object = oRst.Fields(0).Value
             If Not IsDBNull(hc) AndAlso hc.ToString.Contains("从租") Then czjz = True
@@ -55,12 +56,6 @@ Public Class QY_FCS
             oRst.MoveNext()
         Loop
         oRst.Close()
-
-        ' EnterprisePropertyTaxImport starts its messages with the last sheet it read itself; name this one.
-        For i As Integer = first To QY_data.errmsg.Count - 1
-            Dim m As String = QY_data.errmsg(i)
-            QY_data.errmsg(i) = shtName & m.Substring(m.IndexOf(": "))
-        Next
 
         Dim ar As New ArrayList
         ar.Add("SB_FCSCZFWNS")
