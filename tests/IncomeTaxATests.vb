@@ -2,12 +2,11 @@ Imports NPOI.HSSF.UserModel
 
 ''' <summary>The annual A-class enterprise income tax return 2014 (NdsdsDataExporter, 41 sheets).</summary>
 Public Class IncomeTaxATests
-    ''' <summary>The shipped template with the cells BaseInfoLoader and A107041 cut, and a consistent A100000 (D, line n on row n+3).</summary>
+    ''' <summary>The shipped template with the cells BaseInfoLoader cuts, A107041 as shipped, and a consistent A100000 (D, line n on row n+3).</summary>
     Private Shared Function Filled() As HSSFWorkbook
         Dim wb = Xls.Book("SB_NDSDS_2014")
         Xls.Put(wb, "A000000", "C4", "1", "C6", "2014", "C10", "01", "C12", "1", "C13", "01", "C14", "01", "C15", "1",
                 "C16", "1", "F5", "1", "F6", "1", "F7", "1", "F8", "1", "F12", "1")
-        Xls.Put(wb, "A107041", "F6", "1", "D9", "1", "F9", "1")
         Dim lines = {1, 1000, 2, 600, 10, 400, 13, 400, 19, 400, 23, 400, 24, 0.25, 25, 100, 28, 100, 31, 100, 33, 100}
         For i = 0 To lines.Length - 1 Step 2
             Xls.Put(wb, "A100000", "D" & (lines(i) + 3), lines(i + 1))
@@ -23,7 +22,10 @@ Public Class IncomeTaxATests
     Public Sub ReturnIsCheckedAndExported()
         Dim wb = Filled()
         Xls.Put(wb, "A101010", "C4", 1000, "C5", 1000, "C6", 1000)
-        Assert.Empty(Check(wb))
+        Dim errs As ArrayList = Nothing
+        ' a loader that fails shows its exception in a MsgBox
+        Assert.Empty(Ui.Run(Sub() errs = Check(wb)))
+        Assert.Empty(errs)
         Dim t = IncomeTaxBTests.Exported()
         Assert.Equal({"SB_NDSDS_2014_JCXX", "SB_NDSDS_2014", "SB_NDSDS_2014_FB1"}, t.Keys.Take(3))
         Assert.Equal("SB_NDSDS_2014_FB39", t.Keys.Last())
@@ -31,6 +33,7 @@ Public Class IncomeTaxATests
         Assert.Equal("1" & vbTab & "1000", t("SB_NDSDS_2014")(0))
         Assert.Equal("33" & vbTab & "100", t("SB_NDSDS_2014")(32))
         Assert.Equal("1" & vbTab & "1000", t("SB_NDSDS_2014_FB1")(0))
+        Assert.Equal("3" & vbTab & "否" & vbTab & "否", t("SB_NDSDS_2014_FB31")(2))
     End Sub
 
     <Fact>
