@@ -213,7 +213,7 @@ Public Class Form3
         ' isDel() is true are removed.
         If 0 = e.ColumnIndex Then
             If wsbbLst(e.RowIndex).isDel() Then
-                DataGridView1.Rows.Remove(DataGridView1.Rows(e.RowIndex))
+                wsbbLst.RemoveAt(e.RowIndex)
             End If
         End If
         DataGridView1.Columns.Item("CZ").DisplayIndex = 0

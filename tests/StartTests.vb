@@ -71,14 +71,22 @@ Public Class StartTests
     <Fact>
     Public Sub NoAttachmentRowsAreSavedAndReadBack()
         QY_data.filePath = Xls.TempDir()
-        QY_common.setWfbSbData(WfbLine, QY_common.getJmyyLst(JmyyLine))
+        QY_common.setWfbSbData(WfbLine & "86,文化事业建设费,0100,文化事业建设费,0.03,20;", QY_common.getJmyyLst(JmyyLine))
         QY_data.wsbbLst(0).IncomeAmount = "1000"
+        Dim codes = QY_data.wsbbLst.Select(Function(r) r.ToString().Split(vbTab)(0)).Where(Function(c) c <> "14").ToList()
         Ui.Run(Sub()
                    Using f As New Form3
                        f.Show()
+                       Dim grid = CType(f.Controls.Find("DataGridView1", True)(0), DataGridView)
+                       ' 删除此行 on the yearly 城镇土地使用税 row, which has a row after it
+                       Dim click = GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                       click.Invoke(grid, {New DataGridViewCellEventArgs(0, QY_data.wsbbLst.ToList().FindIndex(Function(r) r.TaxItemName = "城镇土地使用税"))})
+                       Assert.Equal(codes.Count, grid.Rows.Count)
                        f.btn_smt.PerformClick()
                    End Using
                End Sub)
+        Dim saved = File.ReadAllText(QY_data.filePath & "/wfb.dat").Split({vbCr}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal(codes, saved.Select(Function(l) l.Split(vbTab)(0)))
         Dim imp As New importWfb With {.filename = "wfb", .filepath = QY_data.filePath & "\wfb.dat"}
         QY_common.setWfbSbData(WfbLine, QY_common.getJmyyLst(JmyyLine))
         Assert.Equal(0.0, Val(QY_data.wsbbLst(0).IncomeAmount))
