@@ -9,11 +9,12 @@ Public Class BaseInfoLoader
         Dim tableArr As New ArrayList
         Dim i As Integer
         Dim strKey As String
+        Dim temprs As ADODB.Recordset = Nothing
         Try
             Connection = conn
             shtName = shtName
             tableArr.Add(tableName)
-            Dim temprs As ADODB.Recordset = QY_common.getSheetData(Connection, shtName)
+            temprs = QY_common.getSheetData(Connection, shtName)
             i = 2
             Dim tableColl As New Collection
             ' The first two rows come before the first labelled row.
@@ -157,10 +158,12 @@ Public Class BaseInfoLoader
             Loop
             tableArr.Add(tableColl)
             QY_data.cwbb.add(tableArr)
-            temprs.Close()
         Catch ex As Exception
             Throw ex
         Finally
+            If temprs IsNot Nothing AndAlso temprs.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                temprs.Close()
+            End If
         End Try
     End Sub
 

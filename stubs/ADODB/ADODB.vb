@@ -28,6 +28,11 @@ Namespace ADODB
         adLockBatchOptimistic = 4
     End Enum
 
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
+
     Friend Module Errors
         ' Messages and HRESULTs as ADODB / Jet report them.
         Friend Function Fail(hr As Integer, msg As String) As Exception
