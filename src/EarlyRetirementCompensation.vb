@@ -100,9 +100,9 @@ Public Class EarlyRetirementCompensation
                 Exit Property
             End If
             value = Val(value).ToString("0.00")
-            ' Does not rerun chkQdsysljs; a new standard takes effect at the next change of
-            ' CompensationAmount or EarlyMonths.
+            ' Reruns chkQdsysljs so the new standard takes effect at once.
             _KCBZ = value
+            chkQdsysljs()
         End Set
     End Property
     Public Property TaxableIncome() As String
@@ -164,8 +164,9 @@ Public Class EarlyRetirementCompensation
                 Exit Property
             End If
             value = Val(value).ToString("0.00")
-            ' Does not recompute ActualTax; only chkQdsysljs reaches setSjkjse.
+            ' Recomputes ActualTax through setSjkjse.
             _PZJMSE = value
+            setSjkjse()
         End Set
     End Property
     Public Property ActualTax() As String
@@ -453,6 +454,7 @@ Public Class EarlyRetirementCompensation
         ' 0100 (entries 5 and 4).
         Dim tmp As String = "0104-0100"
         If 0 < tReports.Count Then
+            If tReports.Contains(tmp) Then tReports.Remove(tmp)
             tReports.Add(reportInfo, tmp)
         Else '报表序列里面没有数据
             tReports.Add(reportInfo, tmp)
