@@ -52,7 +52,7 @@ Public Class EnterpriseIncomeTaxReporter
             End If
         End If
 
-        If (0 <> Val(sht.Item(6)(1))) And (0 <> Val(sht.Item(9)(1))) Then
+        If (0 <> Val(sht.Item("6")(1))) And (0 <> Val(sht.Item("9")(1))) Then
             QY_data.errmsg.add(shtName & ":按收入总额核定和按成本核定只能填写一个.")
         End If
 
