@@ -74,7 +74,7 @@ Public Class EnterpriseIncomeTaxSheets
         End If
 
 
-        If (Not (0 = Val(cReturn(6)(1)))) And (Not (0 = Val(cReturn(9)(1)))) Then
+        If (Not (0 = Val(cReturn("6")(1)))) And (Not (0 = Val(cReturn("9")(1)))) Then
             QY_data.errmsg.add(shtName & ":按收入总额核定和按成本核定只能填写一个.")
         End If
 
