@@ -139,8 +139,9 @@ Public Class FileExport
             sw.Write(Convert.ToBase64String(System.Text.Encoding.GetEncoding("GBK").GetBytes(str.ToString())))
         Catch ex As Exception
             Throw ex
+        Finally
+            sw.Close()
         End Try
-        sw.Close()
         Return True
     End Function
     Public Shared Function createFolder()
