@@ -74,6 +74,7 @@ Public Class Form4
         fileLst = System.IO.Directory.GetFiles(path)
         Dim n As Integer = 0 '已用按钮数
         For i As Integer = 0 To fileLst.Length - 1
+            If n = btn_hasEnter.Length Then Exit For
             ' Drops the folder prefix plus its backslash and a four-character extension, e.g.
             ' "...\123_201208\wfb.txt" gives "wfb".
             Dim tabNm As String = fileLst(i).Substring(pathLn, fileLst(i).Length - pathLn - 4)
