@@ -240,7 +240,7 @@ Public Class GsGzmxFwjBfsr
         Dim tmp1 As Object
         ' The staff entry is a Collection created by GsfwjInfo.saveInfo.
         tmp1 = _staffs(xmLst)
-        If Not tmp1.Contains("income") Then Return True
+        If Not tmp1.Contains("income") Then Return b
         fwjSt = tmp1("income")
         ' An existing "0108" entry means a back-pay row for this person was already saved, so
         ' saveInfo must run for earlier rows before later rows are checked.
