@@ -326,8 +326,8 @@ Partial Public Class IncomesInpForm
         dgv_fwj_ntbc.ColumnHeadersHeight = 50
         dgv_fwj_ntbc.Columns(colorStart + 3).HeaderCell.Style.BackColor = Me.color_sr
         dgv_fwj_ntbc.Columns(colorStart + 5).HeaderCell.Style.BackColor = Me.color_kcbz
-        ' Offsets 6 to 10 run from ntbc_sysljs through ntbc_pzjmse.
-        For col As Integer = 6 To 10
+        ' Offsets 6 to 11 run from ntbc_sysljs through ntbc_sjkjse.
+        For col As Integer = 6 To 11
             dgv_fwj_ntbc.Columns(colorStart + col).HeaderCell.Style.BackColor = Me.color_se
         Next
 
