@@ -196,6 +196,7 @@ Public Class LoadStaffs
                 If "".Equals(x1.Item(7)) AndAlso "邮寄".Equals(x1.Item(6)) Then
 
                     CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & count & "]行年度完税证明送达方式为邮寄时，完税证明邮寄地址列不能为空】")
+                    CommonData.hasErr = True
 
                 End If
 

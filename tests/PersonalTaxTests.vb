@@ -111,6 +111,10 @@ Public Class PersonalTaxTests
         Dim st = Staff()
         Xls.Put(st, "非外籍人员信息", "D2", "110105194912310021")
         Assert.Contains("【非外籍人员信息子模板：第[2]行人的身份证号不正确】", Check(st, Incomes(), Report()))
+        st = Staff()
+        Xls.Put(st, "非外籍人员信息", "G2", "邮寄")
+        Assert.Equal({"【非外籍人员信息子模板：第[2]行年度完税证明送达方式为邮寄时，完税证明邮寄地址列不能为空】"}, Check(st, Incomes(), Report()))
+        Assert.True(CommonData.hasErr)
     End Sub
 
     ''' <summary>Form1's 校验 with MainForm's taxpayer boxes set; returns the messages and whether the controls came back.</summary>
