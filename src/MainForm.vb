@@ -141,6 +141,7 @@ Public Class MainForm
         Dim nsr_Infos As New List(Of String)
 
         Dim configSr As StreamReader = File.OpenText(configFile)
+        Try
         While Not configSr.EndOfStream
             Dim s0 As String = configSr.ReadLine
             ' Blank lines are skipped in both lists, which keeps their indexes equal.
@@ -153,7 +154,9 @@ Public Class MainForm
             info.Add(item(0) & "-" & item(1))
 
         End While
-        configSr.Close()
+        Finally
+            configSr.Close()
+        End Try
         ' nsrInfo must be set before DataSource, because binding raises SelectedIndexChanged,
         ' which indexes nsrInfo.
         nsrInfo = nsr_Infos
