@@ -78,6 +78,7 @@ Public Class OpenFile
     Public Function getlist(ByVal path As String) As Object
         Dim conn As Connection
         conn = OpenFile.getConnection(path, True)
+        Try
         Dim rs As Recordset = New RecordsetClass
         Dim ssql As String
         ' Jet names a worksheet by its sheet name plus "$". The column names come from the header
@@ -99,6 +100,9 @@ Public Class OpenFile
         rs.Close()
         conn.Close()
         MsgBox("执行" & CStr(m) & "次结束！")
+        Finally
+            If conn.State <> ObjectStateEnum.adStateClosed Then conn.Close()
+        End Try
         Return Nothing
     End Function
 
