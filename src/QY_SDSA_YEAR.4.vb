@@ -273,7 +273,7 @@ Partial Public Class QY_SDSA_YEAR
                 icurrName = CInt(equa.Substring(equa.IndexOf(":") + 1, equa.Length - equa.IndexOf(":") - 1))
             End If
             For i = start To icurrName
-                If Sheets.Contains(CStr(i)) Then
+                If Sheets.Contains(If(SubcellName.Contains("f"), "f", "") + CStr(i)) Then
                     If SubcellName.Contains("f") Then
                         stcell = "f" + CStr(i)
                     Else
