@@ -238,7 +238,7 @@ Public Class QY_TDSYS
         Dim numb As String
         If IsDBNull(str) Then
             numb = "0.00"
-        ElseIf str = "—" Or str = "*" Then
+        ElseIf str.ToString = "—" Or str.ToString = "*" Then
             numb = "0.00"
         ElseIf str.ToString.IndexOf("%") > 0 Then
             numb = str.ToString.Replace("%", "")
