@@ -41,13 +41,13 @@ Public Class SbNdsdsCommon
 
         Dim r As Integer = 2
         Dim cp As Integer
+        Dim rst As Recordset = Nothing
 
         SbNdsdsCommon.sheetName = sheetName
 
         Try
             Dim ar As New ArrayList 'add过程所使用的临时容器
             Dim data As Collection
-            Dim rst As Recordset
 
             ar.Add(tableName)
             rst = QY_common.getSheetData(Connection, sheetName) '获取结果集
@@ -81,6 +81,9 @@ Public Class SbNdsdsCommon
 
         Catch ex As Exception
             MsgBox(sheetName & ">" & Str(r) & ":" & Str(cp) & vbCrLf & ex.ToString)
+            If rst IsNot Nothing AndAlso (rst.State And ObjectStateEnum.adStateOpen) <> 0 Then
+                rst.Close()
+            End If
             Throw ex
         End Try
     End Sub
@@ -195,7 +198,7 @@ Public Class SbNdsdsCommon
             End If
             For a = fb To fe
                 ' Rows missing from the sheet are left out of the sum instead of raising an error.
-                If sht.Contains(a) Then
+                If sht.Contains(If(clm.Contains("f"), "f" & a, CStr(a))) Then
                     If clm.Contains("f") Then
                         vv = "f" & a
                     Else
