@@ -21,6 +21,7 @@ Public Class SheetRowLoader
         Dim temprs As ADODB.Recordset = QY_common.getSheetData(Connection, sheetName)
         i = 2
         Dim tableColl As New Collection
+        Try
         Do While i <= 30
             If i > 5 Then
                 strKey = temprs.Fields(0).Value.ToString
@@ -35,7 +36,9 @@ Public Class SheetRowLoader
             i = i + 1
             temprs.MoveNext()
         Loop
-        temprs.Close()
+        Finally
+            temprs.Close()
+        End Try
         tableArr.Add(tableColl)
         QY_data.cwbb.add(tableArr)
     End Sub
