@@ -47,6 +47,7 @@ Public Class StampDutyImport
 
         Dim flg As Boolean = False
         ' Reading stops at EOF or a "结束" marker. The "合计" total row also ends it, further down.
+        Try
         Do While Not (oRst.EOF OrElse "结束" = oRst.Fields(0).Value.ToString)
 
             If i >= 6 And Not IsDBNull(oRst.Fields(0).Value) Then
@@ -110,7 +111,7 @@ Public Class StampDutyImport
                 ' Item 0 holds the row number, so Item(n) is sheet column n. Column 6 must equal
                 ' col2×col5 + col3×col4×col5, within 0.01. For example, 10000 × 0.0003 + 0 gives
                 ' 3, so 3.004 passes and 3.02 is logged.
-                equalRlt(Val(arrtmp.Item(6)), Val(arrtmp.Item(2)) * Val(arrtmp.Item(5)) + Val(arrtmp.Item(3)) * Val(arrtmp.Item(4)) * Val(arrtmp.Item(5)), i - 5, 5)
+                equalRlt(Val(arrtmp.Item(6)), Val(arrtmp.Item(2)) * Val(arrtmp.Item(5)) + Val(arrtmp.Item(3)) * Val(arrtmp.Item(4)) * Val(arrtmp.Item(5)), i - 5, 6)
 
                 ' The column reported is the text before "=". An error is logged whenever calc
                 ' returns True.
@@ -131,7 +132,9 @@ Public Class StampDutyImport
             i = i + 1
             oRst.MoveNext()
         Loop
-        oRst.Close()
+        Finally
+            oRst.Close()
+        End Try
         Return tmp
     End Function
     ''' <summary>
