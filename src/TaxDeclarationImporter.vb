@@ -101,7 +101,7 @@ Public Class TaxDeclarationImporter
                 al.Add(num)
                 ' Reading stops at the first row with an empty column 1 or a total row. The rows
                 ' after it are ignored.
-                If "" = rs.Fields(1).Value.ToString Or "合计" = rs.Fields(0).Value Then
+                If "" = rs.Fields(1).Value.ToString Or "合计" = rs.Fields(0).Value.ToString Then
                     Exit While
                 End If
                 Dim cc1sl As String = ""
