@@ -351,8 +351,9 @@ Public Class TaxDeclarationRow
 
     ''' <summary>
     ''' Each list entry is read as (0) start date, (1) end date, (4) code. A code is valid only if
-    ''' an entry's date range covers the whole row period. A bound that is not a date is open. On
-    ''' failure the message is shown and the code is cleared.
+    ''' an entry's date range covers the whole row period. A bound that is not a date is open; a row
+    ''' period end that is not a date is covered by no dated bound. On failure the message is shown
+    ''' and the code is cleared.
     ''' </summary>
     Private Function chkJmyy(ByVal str As String)
         Dim arr() As String = str.Split(",")
@@ -361,12 +362,12 @@ Public Class TaxDeclarationRow
             Dim chk As Boolean = False
             For j As Integer = 0 To _JMYY.Count - 1
                 If IsDate(_JMYY(j)(0)) Then
-                    If CDate(_SSSQ_Q) < CDate(_JMYY(j)(0)) Then
+                    If Not IsDate(_SSSQ_Q) OrElse CDate(_SSSQ_Q) < CDate(_JMYY(j)(0)) Then
                         Continue For
                     End If
                 End If
                 If IsDate(_JMYY(j)(1)) Then
-                    If CDate(_SSSQ_Z) > CDate(_JMYY(j)(1)) Then
+                    If Not IsDate(_SSSQ_Z) OrElse CDate(_SSSQ_Z) > CDate(_JMYY(j)(1)) Then
                         Continue For
                     End If
                 End If
