@@ -27,6 +27,7 @@ Public Class TaxReliefSheet
     Private Shared Function getFdckfQs()
         shtName = "清算适用"
         Dim oRst = QY_common.getSheetData(cn, shtName)
+        Try
         Dim m = 2
         Dim cT = New Collection
         Dim flag = False
@@ -115,10 +116,11 @@ Public Class TaxReliefSheet
             End If
         End If
 
-        ' This closes only the recordset. The connection stays open until closeConn.
-        oRst.Close()
-
         Return cT
+        Finally
+            ' This closes only the recordset. The connection stays open until closeConn.
+            oRst.Close()
+        End Try
     End Function
 
     Public Shared Function changeStr(ByVal str) As String
@@ -126,7 +128,7 @@ Public Class TaxReliefSheet
 
         If IsDBNull(str) Then
             res = "0"
-        ElseIf str = "—" Or str = "*" Then
+        ElseIf str.ToString = "—" Or str.ToString = "*" Then
             res = "0"
         ElseIf str.ToString.IndexOf("%") > 0 Then
             res = str.ToString.Replace("%", "")
