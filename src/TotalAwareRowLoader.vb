@@ -14,10 +14,11 @@ Public Class TotalAwareRowLoader
         Dim j As Integer
         Dim strKey As String
         Dim colArr As ArrayList
+        Dim temprs As ADODB.Recordset = Nothing
         Try
             Dim tableArr As New ArrayList
             tableArr.Add(tableName)
-            Dim temprs As ADODB.Recordset = QY_common.getSheetData(Connection, sheetName)
+            temprs = QY_common.getSheetData(Connection, sheetName)
             Dim tableColl As New Collection
             Do While Not temprs.EOF
                 If i > 3 Then
@@ -55,6 +56,9 @@ Public Class TotalAwareRowLoader
             MsgBox(sheetName & ">" & Str(i) & ":" & Str(j) + vbNewLine + ex.ToString)
             Throw ex
         Finally
+            If temprs IsNot Nothing AndAlso temprs.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                temprs.Close()
+            End If
         End Try
     End Sub
 End Class
