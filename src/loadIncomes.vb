@@ -43,6 +43,7 @@ Public Class LoadIncomes
             sheets.Add(bSheet, CStr(i))
         Next
         _conn = OpenFile.getConnection(fileName, True)
+        Try
         ret = income(sheets)
         Dim j As Integer
         ' Only _staffs is scanned, so _statffWs entries get no 0101/0118 cross-check.
@@ -84,10 +85,12 @@ Public Class LoadIncomes
                 End If
             End If
         Next
+        Finally
         ' State 1 is adStateOpen; the close is skipped when the connection is not open.
         If 1 = _conn.State Then
             _conn.Close()
         End If
+        End Try
         Return ret
     End Function
 
@@ -373,6 +376,7 @@ Public Class LoadIncomes
                 End If
                 rs.MoveNext()
             End While
+            rs.Close()
 
         Next
         If (IncomeIdCount <> CommonData.zgZjlen) Then
