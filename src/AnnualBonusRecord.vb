@@ -457,12 +457,12 @@ Public Class AnnualBonusRecord
         If tGrInfo.Contains("report") Then
             tSbxxs = tGrInfo("report")
         End If
-        ' Collection.Add throws if this key is already present, so this is called at most once per
-        ' person's report collection.
+        ' A line already under this key, from an earlier row for the same person, is replaced.
         tKeyNm2 = "0102-0100"
         ' Both branches add the entry; only a newly created report collection also needs attaching
         ' to the person.
         If tSbxxs.Count > 0 Then
+            If tSbxxs.Contains(tKeyNm2) Then tSbxxs.Remove(tKeyNm2)
             tSbxxs.Add(tSbxx, tKeyNm2)
         Else
             tSbxxs.Add(tSbxx, tKeyNm2)

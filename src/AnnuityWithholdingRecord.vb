@@ -525,10 +525,10 @@ Public Class AnnuityWithholdingRecord
         If xmzjZjhmObj.Contains("report") Then
             xmzjZjhmObjIncome = xmzjZjhmObj("report")
         End If
-        ' Collection.Add raises an error if this key already exists, so this runs once per person
-        ' per report collection.
+        ' A line already under this key, from an earlier row for the same person, is replaced.
         Dim incomeKey As String = "0114-0100"
         If 0 < xmzjZjhmObjIncome.Count Then
+            If xmzjZjhmObjIncome.Contains(incomeKey) Then xmzjZjhmObjIncome.Remove(incomeKey)
             xmzjZjhmObjIncome.Add(obj, incomeKey)
         Else
             xmzjZjhmObjIncome.Add(obj, incomeKey)

@@ -740,12 +740,12 @@ Public Class ForeignTaxpayerIncome
         tC.Add(_PZJME)
         tC.Add(_SJKJE)
         tC.Add("")
-        ' The report key is detail code and item. Adding a second line with the same key raises an
-        ' error, because nothing is removed first here.
+        ' The report key is detail code and item; a second line with the same key replaces the first.
         Dim xmmx = _SDMX & "-" & _SDXM
         Dim rC As New VB.Collection
         If cc.Contains("report") Then
             rC = cc("report")
+            If rC.Contains(xmmx) Then rC.Remove(xmmx)
             rC.Add(tC, xmmx)
         Else
             rC.Add(tC, xmmx)

@@ -340,9 +340,9 @@ Public Class GsGzmxFwjBfsr
 
         Dim key As String
         key = "0108-0100"
-        ' Both branches add under the same key, so a second call for the same person throws
-        ' because Collection.Add rejects an existing key.
+        ' Both branches add under the same key; a second call for the same person replaces the line.
         If incomeInfo2.Count > 0 Then
+            If incomeInfo2.Contains(key) Then incomeInfo2.Remove(key)
             incomeInfo2.Add(tmp2, key)
         Else
             incomeInfo2.Add(tmp2, key)

@@ -691,6 +691,7 @@ Public Class IncomeDetailRecord
         End If
         ' A new "report" collection is attached to the staff entry only when it was created here.
         If 0 < tmpUI.Count Then
+            If tmpUI.Contains(newKey) Then tmpUI.Remove(newKey)
             tmpUI.Add(tmpr, newKey)
         Else
             tmpUI.Add(tmpr, newKey)

@@ -533,13 +533,13 @@ Public Class NonSalaryIncomeRecord
             tmpryReports = ryVal.item("report")
         End If
 
-        ' Collection.Add throws on a duplicate key, so each detail item and income item pair can
-        ' be added only once per person.
+        ' A second line for the same detail item and income item pair replaces the first.
         Dim reportKey As String = _XMMX & "-" & _SDXM
         ' Both branches add the row. Only the first row also attaches the report collection to the
         ' person, because an existing one is already attached.
         If (0 < tmpryReports.Count) Then
             ''此人收入明细中包括多项 ''说明已插入ryreports
+            If tmpryReports.contains(reportKey) Then tmpryReports.remove(reportKey)
             tmpryReports.add(KinOfReport, reportKey)
         Else
             ''此人第一笔收入明细

@@ -475,9 +475,9 @@ Public Class SalesPackageWageRecord
         '向第二维添加记录
         Dim sszl As String = "0110-0100"
         ' Both branches add the row, but only a collection created here is attached to the staff.
-        ' Collection.Add throws if "0110-0100" is already present, so this runs once per staff per
-        ' report build.
+        ' A row already under "0110-0100" is replaced.
         If staffRep.Count > 0 Then
+            If staffRep.Contains(sszl) Then staffRep.Remove(sszl)
             staffRep.Add(repArr, sszl)
         Else
             staffRep.Add(repArr, sszl)

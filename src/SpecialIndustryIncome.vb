@@ -513,8 +513,8 @@ Public Class SpecialIndustryIncome
     End Sub
 
     ''' <summary>
-    ''' Adds one report line under the fixed key "0105-0100". Adding it a second time to the same
-    ''' report collection throws.
+    ''' Adds one report line under the fixed key "0105-0100". Adding it a second time replaces the
+    ''' first.
     ''' </summary>
     Public Sub saveReportsInfo(ByVal pSssqq As String, ByVal pSssqz As String)
         Dim tmpReportInfo As New ArrayList()
@@ -558,6 +558,7 @@ Public Class SpecialIndustryIncome
 
         ' Only the else branch attaches the report collection to the staff entry.
         If 0 < tmpCol.Count Then
+            If tmpCol.Contains(key) Then tmpCol.Remove(key)
             tmpCol.Add(tmpReportInfo, key)
         Else
             tmpCol.Add(tmpReportInfo, key)

@@ -359,9 +359,10 @@ Public Class StockOptionExerciseIncome
             earnings = staff("report")
         End If
 
-        ' Collection.Add throws on an existing key, so this runs once per staff member.
+        ' A line already under this key is replaced.
         Dim earKey As String = "0112-0100"
         If earnings.Count > 0 Then
+            If earnings.Contains(earKey) Then earnings.Remove(earKey)
             earnings.Add(earh, earKey)
         Else
             earnings.Add(earh, earKey)

@@ -610,8 +610,8 @@ Public Class TerminationCompensationRecord
 
         Dim tmpKey As String = "0103-0100"
         If 0 < subReportCollect.Count Then
-            ' Both branches add under the same key, and Collection.Add throws when the key already
-            ' exists. A second call for the same person therefore fails, unlike saveInfo.
+            ' A line already under this key is replaced, as saveInfo replaces its entry.
+            If subReportCollect.Contains(tmpKey) Then subReportCollect.Remove(tmpKey)
             subReportCollect.Add(rIncome, tmpKey)
         Else
             subReportCollect.Add(rIncome, tmpKey)

@@ -24,6 +24,7 @@ Public Class ManualEntryTests
         CommonData.fwjQnjjLst = New BindingList(Of AnnualBonusRecord) : CommonData.fwjNtbcLst = New BindingList(Of EarlyRetirementCompensation)
         CommonData.fwjJchtLst = New BindingList(Of TerminationCompensationRecord) : CommonData.fwjDbgryLst = New BindingList(Of SalesPackageWageRecord)
         CommonData.fwjGpqqLst = New BindingList(Of StockOptionExerciseIncome) : CommonData.fwjFgzLst = New BindingList(Of NonSalaryIncomeRecord)
+        CommonData.fwjTzbfLst = New BindingList(Of GsGzmxFwjBfsr) : CommonData.fwjTshyLst = New BindingList(Of SpecialIndustryIncome) : CommonData.fwjZfnjLst = New BindingList(Of AnnuityWithholdingRecord)
         For Each p In {"data\gsmx_" & Nsrsbh & ".data", "data\" & Nsrsbh & "_" & Now.AddMonths(-1).ToString("yyyyMM")}
             Dim full = Path.Combine(Application.StartupPath, p.Replace("\", "/"))
             If File.Exists(full) Then File.Delete(full)
@@ -197,6 +198,30 @@ Public Class ManualEntryTests
         Assert.Empty(Export())
         Assert.True(CommonData.hasErr)
         Assert.Equal(7, CommonData.errMsg.Cast(Of String).Count(Function(m) m.Contains("姓名为王五的人员在员工信息表中不存在")))
+    End Sub
+
+    <Fact>
+    Public Sub SamePersonOnTwoIncomeRowsIsReported()
+        CommonData.fwjryLst.Add(New GsfwjInfo(T(Zhang))) : CommonData.wjryLst.Add(New GsWjryInfo(T(John)))
+        Dim row = Function(n As Integer) T("x|张三|10|" & Id1 & New String("|"c, n)).Split(vbTab)
+        For i = 1 To 2
+            CommonData.fwjQnjjLst.Add(New AnnualBonusRecord(row(14)))
+            CommonData.fwjNtbcLst.Add(New EarlyRetirementCompensation(row(12)))
+            CommonData.fwjJchtLst.Add(New TerminationCompensationRecord(row(19)))
+            CommonData.fwjDbgryLst.Add(New SalesPackageWageRecord(row(18)))
+            CommonData.fwjGpqqLst.Add(New StockOptionExerciseIncome(row(10)))
+            CommonData.fwjZcgzLst.Add(New IncomeDetailRecord(row(31)))
+            CommonData.fwjTzbfLst.Add(New GsGzmxFwjBfsr(row(9)))
+            CommonData.fwjTshyLst.Add(New SpecialIndustryIncome(row(16)))
+            CommonData.fwjZfnjLst.Add(New AnnuityWithholdingRecord(row(12)))
+            CommonData.fwjFgzLst.Add(New NonSalaryIncomeRecord(row(16)))
+            CommonData.wjSrmxLst.Add(New ForeignTaxpayerIncome(T(JohnIncome).Split(vbTab)))
+        Next
+        Assert.Empty(Export())
+        Dim msgs = CommonData.errMsg.Cast(Of String)
+        Assert.Equal(9, msgs.Count(Function(m) m.Contains("第[1]行，证照号码为" & Id1 & "，姓名为张三的人员存在重复!")))
+        Assert.Contains("【非工资薪金收入模板第[1]行，证照号码为" & Id1 & "，姓名为张三的人员明细项目存在重复】", msgs)
+        Assert.Contains("【外籍纳税人收入明细模板：第[1]行所得项目明细存在重复】", msgs)
     End Sub
 
     <Fact>
