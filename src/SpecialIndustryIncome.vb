@@ -508,7 +508,7 @@ Public Class SpecialIndustryIncome
 
         ' Collection.Add throws on a key that already exists, so any old "0105" entry must go
         ' first.
-        tmpSrMx.Remove("0105")
+        If tmpSrMx.Contains("0105") Then tmpSrMx.Remove("0105")
         tmpSrMx.Add(tmpIncomeInfo, "0105")
     End Sub
 
