@@ -348,9 +348,9 @@ Public Class GsfwjInfo
         End If
 
 
-        ' This message does not set hasErr.
         If "".Equals(_WSZMYJDZ) And "邮寄".Equals(_NDWSZSDFS) Then
             CommonData.errMsg.Add("【非外籍人员信息子模板：第[" & pId & "]行年度完税证明送达方式为邮寄时，完税证明邮寄地址列不能为空】")
+            hasErr = True
         End If
 
         ' Employees must name exactly the same work unit as nsrmc.

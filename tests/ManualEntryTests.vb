@@ -225,10 +225,16 @@ Public Class ManualEntryTests
     End Sub
 
     <Fact>
-    Public Sub DuplicateStaffIdIsReported()
+    Public Sub StaffRowRulesAreReported()
         CommonData.fwjryLst.Add(New GsfwjInfo(T(Zhang)))
         CommonData.fwjryLst.Add(New GsfwjInfo(T(Zhang.Replace("张三", "李四"))))
         Assert.Empty(Export())
         Assert.Contains("【非外籍人员信息子模板：第[1]行证照号码存在重复】", CommonData.errMsg.Cast(Of String))
+        ' 邮寄 with no address stops the export on its own.
+        CommonData.fwjryLst = New BindingList(Of GsfwjInfo) From {New GsfwjInfo(T(Zhang.Replace("不需要", "邮寄")))}
+        CommonData.fwjZcgzLst.Add(New IncomeDetailRecord(T("0101|张三|10|" & Id1 & "|10000" & New String("|"c, 28)).Split(vbTab)))
+        Assert.Empty(Export())
+        Assert.Equal({"【非外籍人员信息子模板：第[0]行年度完税证明送达方式为邮寄时，完税证明邮寄地址列不能为空】"}, CommonData.errMsg.Cast(Of String))
+        Assert.True(CommonData.hasErr)
     End Sub
 End Class
