@@ -684,7 +684,7 @@ Public Class BusinessTaxReportLoader
         ' "1234.50".
         If (IsDBNull(str)) Then
             changeStr = "0"
-        ElseIf (str = "—" Or str = "*") Then
+        ElseIf (str.ToString = "—" Or str.ToString = "*") Then
             changeStr = "0"
         Else
             changeStr = str.ToString().Replace(",", "")

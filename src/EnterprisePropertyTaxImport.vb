@@ -532,7 +532,7 @@ Public Class EnterprisePropertyTaxImport
         End If
         Dim returnStr As String
         ' "—" and "*" mean no amount and read as zero.
-        If str = "—" Or str = "*" Then
+        If str.ToString = "—" Or str.ToString = "*" Then
             returnStr = "0"
         ElseIf str.ToString.IndexOf("%") > 0 Then
             returnStr = str.ToString.Replace("%", "")

@@ -86,7 +86,7 @@ Public Class IncomeTaxSheetLoader
         If IsDBNull(str) Then
             Return "0"
         End If
-        If str = "—" Or str = "*" Then
+        If str.ToString = "—" Or str.ToString = "*" Then
             Return "0"
         End If
 

@@ -85,7 +85,7 @@ Public Class LandValueTaxImporter
         End If
         ' "—" and "*" count as zero, "3%" becomes "0.03", and commas are dropped. A leading "%" is
         ' not read as a percentage.
-        If str = "—" Or str = "*" Then
+        If str.ToString = "—" Or str.ToString = "*" Then
             Return "0"
         ElseIf str.ToString.IndexOf("%") > 0 Then
             d = str.ToString.Replace("%", "")

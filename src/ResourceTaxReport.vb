@@ -166,7 +166,7 @@ Public Class ResourceTaxReport
     Public Shared Function changeStr(ByVal str As Object) As String
         If IsDBNull(str) Then
             changeStr = "0"
-        ElseIf str = "—" Or str = "*" Then
+        ElseIf str.ToString = "—" Or str.ToString = "*" Then
             changeStr = "0"
         Else
             changeStr = str.ToString.Replace(",", "")

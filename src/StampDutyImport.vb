@@ -147,7 +147,7 @@ Public Class StampDutyImport
         Dim drr As String
         If IsDBNull(str) Then
             drr = "0"
-        ElseIf str = "—" Or str = "*" Then
+        ElseIf str.ToString = "—" Or str.ToString = "*" Then
             drr = "0"
         Else
             ' For example, "3%" becomes 0.03 and "1,234" becomes 1234.

@@ -410,7 +410,7 @@ Public Class TaxDeclarationExporter
         If IsDBNull(str) Then
             ret = "0"
         Else
-            If str = "—" Or str = "*" Then
+            If str.ToString = "—" Or str.ToString = "*" Then
                 ret = "0"
             Else
                 ret = str.ToString.Replace(",", "")

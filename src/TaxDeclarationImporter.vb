@@ -276,7 +276,7 @@ Public Class TaxDeclarationImporter
     Public Shared Function changeStr(ByVal str As Object) As String
         If IsDBNull(str) Then
             changeStr = "0"
-        ElseIf str = "—" Or str = "*" Then
+        ElseIf str.ToString = "—" Or str.ToString = "*" Then
             changeStr = "0"
         ElseIf str.ToString.IndexOf("%") > 0 Then
             changeStr = str.ToString.Replace("%", "")
