@@ -77,7 +77,7 @@ Partial Public Class QY_SDSA_YEAR
                     If IsDBNull(rs.Fields(0).Value) Then Continue For
 
 
-                    If "合计" = rs.Fields(0).Value Then
+                    If "合计" = rs.Fields(0).Value.ToString Then
                         ' If the total line comes before any numbered row, a zero row keyed "1"
                         ' (label plus 16 zeros) is made so the totals below have a row to extend.
                         If 0 = FBA09.Count Then

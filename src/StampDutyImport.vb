@@ -51,7 +51,7 @@ Public Class StampDutyImport
         Do While Not (oRst.EOF OrElse "结束" = oRst.Fields(0).Value.ToString)
 
             If i >= 6 And Not IsDBNull(oRst.Fields(0).Value) Then
-                If "合计" = oRst.Fields(0).Value Or "结束" = oRst.Fields(0).Value.ToString Then
+                If "合计" = oRst.Fields(0).Value.ToString Or "结束" = oRst.Fields(0).Value.ToString Then
                     Exit Do
                 End If
                 arrtmp = New ArrayList
