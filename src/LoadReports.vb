@@ -217,9 +217,9 @@ Public Class LoadReports
 				Return False
 			End If
 		Finally
-			' State 1 is adStateOpen, so only open objects are closed.
-			If rs.State = 1 Then rs.Close()
-			If cnst.State = 1 Then cnst.Close()
+			' Only open objects are closed.
+			If rs.State = ObjectStateEnum.adStateOpen Then rs.Close()
+			If cnst.State = ObjectStateEnum.adStateOpen Then cnst.Close()
 		End Try
 		Return True
 	End Function

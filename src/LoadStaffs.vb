@@ -22,9 +22,8 @@ Public Class LoadStaffs
 
             comXs1 = "SELECT [工号],[姓名],[证照类型],[证照号码],[职业],[职务],[年度完税证明送达方式],[完税证明邮寄地址],[邮寄地址邮政编码],[户籍所在地地址],[学历],[销售费用大包干人员及特殊行业人员],[联系电话],[医疗保险金],[养老保险金],[住房公积金],[失业保险金],[是否雇员],[工作单位] FROM [非外籍人员信息$]"
 
-            ' 3 is adOpenStatic and -1 is adLockUnspecified, giving a read-only static snapshot of
-            ' the sheet.
-            rs.Open(comXs1, conn, 3, -1)
+            ' A static cursor with the default lock gives a read-only snapshot of the sheet.
+            rs.Open(comXs1, conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             count = 1
             Dim j As Integer = 0
             Dim fsCount1 As Integer = rs.Fields.Count
@@ -267,7 +266,7 @@ Public Class LoadStaffs
             ' header exactly.
             comXs2 = "SELECT [工号],[中文姓名],[英文姓名],[证照类型],[证照号码],[出生日期],[国籍 ],[性别],[通信地址],[联系电话],[邮政编码],[工作单位],[出生地中文],[出生地英文],[境外地址中文],[境外地址英文],[外籍纳税人编码],[劳动就业证号码],[职业],[境内职务],[境外职务],[是否已入境],[入境时间],[任职期限],[预计在华时间],[预计离境时间],[境内任职单位名称],[境内任职单位地址],[境内任职单位税务登记号],[境内任职单位邮政编码],[境内任职单位联系电话],[境内受聘或签约单位名称],[境内受聘或签约单位地址],[境内受聘或签约单位税务登记号],[境内受聘或签约单位邮政编码],[境内受聘或签约单位联系电话],[境外派遣公司名称中文],[境外派遣公司名称英文],[境外派遣公司地址中文],[境外派遣公司地址英文],[境外支付地],[境内支付地],[是否雇员],[是否董事],[负担方],[预计离境时间是否可预期] FROM [外籍人员信息$]"
 
-            rs.Open(comXs2, conn, 3, -1)
+            rs.Open(comXs2, conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             count = 1
             Dim fsCount2 As Integer = rs.Fields.Count
             CommonData.chkSht = "外籍员工基础信息"
@@ -516,15 +515,14 @@ Public Class LoadStaffs
 
         Finally
 
-            ' State 1 is adStateOpen. Close is called only on open objects, which covers a failure
-            ' before either was opened.
-            If 1 = rs.State Then
+            ' Close is called only on open objects, which covers a failure before either was opened.
+            If ADODB.ObjectStateEnum.adStateOpen = rs.State Then
 
                 rs.Close()
 
             End If
 
-            If 1 = conn.State Then
+            If ADODB.ObjectStateEnum.adStateOpen = conn.State Then
 
                 conn.Close()
 

@@ -86,8 +86,8 @@ Public Class LoadIncomes
             End If
         Next
         Finally
-        ' State 1 is adStateOpen; the close is skipped when the connection is not open.
-        If 1 = _conn.State Then
+        ' The close is skipped when the connection is not open.
+        If ObjectStateEnum.adStateOpen = _conn.State Then
             _conn.Close()
         End If
         End Try
