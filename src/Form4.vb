@@ -80,7 +80,7 @@ Public Class Form4
             Dim tabNm As String = fileLst(i).Substring(pathLn, fileLst(i).Length - pathLn - 4)
             If "wfb".Equals(tabNm) Then
                 Dim wfb As String = My.Computer.FileSystem.ReadAllText(fileLst(i))
-                Dim lines As String() = wfb.Split(vbCrLf)
+                Dim lines As String() = wfb.Split(vbCr)
                 ' Cleared first so a rescan does not add the same rows twice.
                 wfblst.Clear()
                 For Each line As String In lines
