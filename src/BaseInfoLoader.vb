@@ -161,7 +161,7 @@ Public Class BaseInfoLoader
         Catch ex As Exception
             Throw ex
         Finally
-            If temprs IsNot Nothing AndAlso temprs.State <> ADODB.ObjectStateEnum.adStateClosed Then
+            If temprs IsNot Nothing AndAlso ADODB.ObjectStateEnum.adStateOpen = temprs.State Then
                 temprs.Close()
             End If
         End Try

@@ -101,7 +101,7 @@ Public Class OpenFile
         conn.Close()
         MsgBox("执行" & CStr(m) & "次结束！")
         Finally
-            If conn.State <> ObjectStateEnum.adStateClosed Then conn.Close()
+            If ObjectStateEnum.adStateOpen = conn.State Then conn.Close()
         End Try
         Return Nothing
     End Function

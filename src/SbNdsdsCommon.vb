@@ -81,7 +81,7 @@ Public Class SbNdsdsCommon
 
         Catch ex As Exception
             MsgBox(sheetName & ">" & Str(r) & ":" & Str(cp) & vbCrLf & ex.ToString)
-            If rst IsNot Nothing AndAlso (rst.State And ObjectStateEnum.adStateOpen) <> 0 Then
+            If rst IsNot Nothing AndAlso ObjectStateEnum.adStateOpen = rst.State Then
                 rst.Close()
             End If
             Throw ex

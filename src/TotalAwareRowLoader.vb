@@ -56,7 +56,7 @@ Public Class TotalAwareRowLoader
             MsgBox(sheetName & ">" & Str(i) & ":" & Str(j) + vbNewLine + ex.ToString)
             Throw ex
         Finally
-            If temprs IsNot Nothing AndAlso temprs.State <> ADODB.ObjectStateEnum.adStateClosed Then
+            If temprs IsNot Nothing AndAlso ADODB.ObjectStateEnum.adStateOpen = temprs.State Then
                 temprs.Close()
             End If
         End Try

@@ -29,7 +29,6 @@ Namespace ADODB
     End Enum
 
     Public Enum ObjectStateEnum
-        adStateClosed = 0
         adStateOpen = 1
     End Enum
 
