@@ -36,6 +36,7 @@ Public Class AnnuityWithholdingRecord
         _ZJLX = param(2)
         _ZJHM = param(3)
         _ZFFS = param(4)
+        Call setYfs()
         _ZFJE = param(5)
         _GRZHYE = param(6)
         _WSNJJE = param(7)
@@ -131,9 +132,6 @@ Public Class AnnuityWithholdingRecord
             End If
             _ZFJE = value
             '获取应纳税所得额
-            If Val(_ZFJE) = 0 Then
-                Return
-            End If
             Call setNjynssde()
         End Set
 
@@ -557,13 +555,14 @@ Public Class AnnuityWithholdingRecord
     End Function
 
     ''' <summary>
-    ''' yf is not copied. Later recalculation here uses this instance's own month count.
+    ''' yf is not copied; it is derived again from the copied payment mode.
     ''' </summary>
     Public Sub setAllValue(ByRef param As AnnuityWithholdingRecord)
         _XM = param._XM
         _ZJLX = param._ZJLX
         _ZJHM = param._ZJHM
         _ZFFS = param._ZFFS
+        Call setYfs()
         _ZFJE = param._ZFJE
         _GRZHYE = param._GRZHYE
         _WSNJJE = param._WSNJJE

@@ -279,11 +279,9 @@ Public Class SpecialIndustryIncome
         ' 1500.00.
         Dim tmp As Double = Val(_YJYNSSDEHZ) / 12 - Val(_KCBZ)
 
-        ' At zero or below, only the base is reset. The rate, quick deduction and later fields
-        ' keep their previous values.
+        ' At zero or below, the base is 0.00, and the rate, quick deduction and tax follow it.
         If tmp <= 0 Then
-            _SYSLJS = "0.00"
-            Return
+            tmp = 0
         End If
 
         _SYSLJS = Format(tmp, "0.00")

@@ -133,6 +133,24 @@ Public Class ManualEntryTests
     End Sub
 
     <Fact>
+    Public Sub ChangedAmountsRecomputeTheTax()
+        ' 特殊行业: 120000 a year taxed, then lowered to 30000: 2500 a month is under 3500, so nothing is due.
+        Dim s As New SpecialIndustryIncome With {.ExpectedIncomeTotal = "120000"}
+        s.ExpectedIncomeTotal = "30000"
+        Assert.Equal({"0.00", "0", "0.00", "0.00"}, {s.CumulativeTaxableIncome, s.TaxRate, s.AnnualTaxDue, s.WithheldTaxAmount})
+        ' 支付年金 paid quarterly (30), a draft row edited: 6000 is 2000 a month at 10 % − 105, (200 − 105) × 3.
+        Dim d As New AnnuityWithholdingRecord(T("0114|张三|10|" & Id1 & "|30|3000|0|0|3000.00|0.03|0|270.00|270.00").Split(vbTab))
+        d.PaymentAmount = "6000"
+        Assert.Equal({"0.1", "285.00"}, {d.TaxRate, d.YNSE})
+        ' The grid's copy of it (setAllValue) edited: 9000 is 3000 a month, (300 − 105) × 3; then nothing paid.
+        Dim g As New AnnuityWithholdingRecord : g.setAllValue(d)
+        g.PaymentAmount = "9000"
+        Assert.Equal({"0.1", "585.00"}, {g.TaxRate, g.YNSE})
+        g.PaymentAmount = "0"
+        Assert.Equal({"0.00", "0", "0.00", "0.00"}, {g.YNSSDE, g.TaxRate, g.YNSE, g.ActualTaxableAmount})
+    End Sub
+
+    <Fact>
     Public Sub ReportTotalsOfDraftAndSavedRowsFollowTheirFields()
         ' Rows as readGsTmpFile reads them from the draft, copied as the grids' 保存 does; 导出 writes the report lines.
         Dim p = Function(l As String) T(l).Split(vbTab)
