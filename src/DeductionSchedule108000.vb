@@ -30,12 +30,12 @@ Public Class DeductionSchedule108000
                         ccol = New ArrayList
                         ccol.Add(colc)
 
-                        ' A total row keeps its label whole. Other labels are cut to three
-                        ' characters, and shorter text makes Substring throw.
+                        ' A total row keeps its label whole. Other labels are cut to their
+                        ' first three characters.
                         If "合计" = rs.Fields(1).Value.ToString Then
                             ccol.Add(rs.Fields(1).Value.ToString)
                         Else
-                            ccol.Add(changeStr(rs.Fields(1).Value.ToString.Substring(0, 3)))
+                            ccol.Add(changeStr(Left(rs.Fields(1).Value.ToString, 3)))
                         End If
 
                         For col = jc To sColm

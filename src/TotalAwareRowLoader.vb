@@ -33,10 +33,9 @@ Public Class TotalAwareRowLoader
                         colArr = New ArrayList
                         colArr.Add(strKey)
                         For j = jc To sColm
-                            ' Column 3 keeps only its first character, and an empty cell makes
-                            ' Substring throw.
+                            ' Column 3 keeps only its first character.
                             If 3 = j Then
-                                colArr.Add(changeStr(temprs.Fields(j).Value.ToString.Substring(0, 1)))
+                                colArr.Add(changeStr(Left(temprs.Fields(j).Value.ToString, 1)))
                             Else
                                 colArr.Add(changeStr(temprs.Fields(j).Value.ToString))
                             End If

@@ -22,6 +22,9 @@ Public Class IncomeTaxATests
     Public Sub ReturnIsCheckedAndExported()
         Dim wb = Filled()
         Xls.Put(wb, "A101010", "C4", 1000, "C5", 1000, "C6", 1000)
+        ' list rows with their 行次 but no 投资性质 (A107011 D) or country (A108000 B)
+        Xls.Put(wb, "A107011", "A4", 1, "B4", "某公司", "E4", 100)
+        Xls.Put(wb, "A108000", "A4", 1, "C4", 100)
         Dim errs As ArrayList = Nothing
         ' a loader that fails shows its exception in a MsgBox
         Assert.Empty(Ui.Run(Sub() errs = Check(wb)))
@@ -34,6 +37,8 @@ Public Class IncomeTaxATests
         Assert.Equal("33" & vbTab & "100", t("SB_NDSDS_2014")(32))
         Assert.Equal("1" & vbTab & "1000", t("SB_NDSDS_2014_FB1")(0))
         Assert.Equal("3" & vbTab & "否" & vbTab & "否", t("SB_NDSDS_2014_FB31")(2))
+        Assert.StartsWith(String.Join(vbTab, {"1", "0", "0", "100", ""}), t("SB_NDSDS_2014_FB24")(0))
+        Assert.StartsWith(String.Join(vbTab, {"1", "0", "100", ""}), t("SB_NDSDS_2014_FB34")(0))
     End Sub
 
     <Fact>
