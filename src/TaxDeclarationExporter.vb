@@ -138,7 +138,7 @@ Public Class TaxDeclarationExporter
             ' sheet.
             QY_data.cwbb.add(sheetData)
         Catch ex As Exception
-
+            Throw ex
         Finally
             closeConn()
         End Try
@@ -182,9 +182,8 @@ Public Class TaxDeclarationExporter
 
             listsheet = "1"
 
-            ' The loop has no end-of-file test. It ends at the first row after 48 whose column 1
-            ' is empty.
-            Do While Not (lineNum > 48 And oRst.Fields(1).Value.ToString = "")
+            ' It ends at the first row after 48 whose column 1 is empty, or at the end of the sheet.
+            Do While Not (oRst.EOF OrElse (lineNum > 48 And oRst.Fields(1).Value.ToString = ""))
                 If lineNum = 2 Then
                     sub1.Add(listsheet)
                 End If
@@ -272,7 +271,7 @@ Public Class TaxDeclarationExporter
             sheetData.Add(t_sheet)
             QY_data.cwbb.add(sheetData)
         Catch ex As Exception
-
+            Throw ex
         Finally
             closeConn()
         End Try
@@ -311,9 +310,8 @@ Public Class TaxDeclarationExporter
 
             listsheet = "1"
 
-            ' The loop has no end-of-file test. It ends at the first row after 39 whose column 1
-            ' is empty.
-            Do While Not (lineNum > 39 And oRst.Fields(1).Value.ToString = "")
+            ' It ends at the first row after 39 whose column 1 is empty, or at the end of the sheet.
+            Do While Not (oRst.EOF OrElse (lineNum > 39 And oRst.Fields(1).Value.ToString = ""))
                 If lineNum = 2 Then
                     sub1.Add(listsheet)
                 End If
@@ -394,7 +392,7 @@ Public Class TaxDeclarationExporter
 
             QY_data.cwbb.add(sheetData)
         Catch ex As Exception
-
+            Throw ex
         Finally
             closeConn()
         End Try

@@ -156,6 +156,25 @@ Public Class OtherReturnsTests
         Assert.Equal(messages, Check(name, changes).Cast(Of String))
     End Sub
 
+    ' The unused 被投资单位 rows and the 结束 row deleted: the sheet is read to its end.
+    <Theory>
+    <InlineData("投资者查账", "投资者个税（查账）", 49, "SB_SJTGSDBC", "1|10|" & ID)>
+    <InlineData("投资者核定", "投资者个税（核定）", 40, "SB_SJTGSDBH", "1|10|" & ID)>
+    Public Sub SheetEndingAtItsLastInvesteeIsRead(name As String, sheet As String, firstUnused As Integer, code As String, rowWanted As String)
+        QY_data.errmsg = New ArrayList : QY_data.cwbb = New ArrayList
+        Assert.Empty(Check(name, Enumerable.Range(firstUnused, 5).SelectMany(Function(r) New Object() {sheet & "!A" & r, Nothing}).ToArray()))
+        Assert.Contains(Rows(code), Function(r) r.StartsWith(rowWanted))
+    End Sub
+
+    ' A return whose sheet cannot be read (here renamed) stops 校验 rather than being left out of the .dat.
+    <Fact>
+    Public Sub UnreadableSheetStopsTheCheck()
+        Dim wb = Xls.Book("SB_GRCBJYB")
+        wb.SetSheetName(wb.GetSheetIndex("承包承租个税"), "Sheet1")
+        Dim imp As New importGRCBJYB With {.filepath = Xls.Save(wb, Xls.TempDir(), "SB_GRCBJYB")}
+        Assert.ThrowsAny(Of Exception)(Sub() imp.check())
+    End Sub
+
     ' 校验 of every return and 无附表申报 into one cwbb, then the .dat: Base64 of GBK text, each table between its code lines.
     <Fact>
     Public Sub DatHoldsEveryReturn()

@@ -19,12 +19,13 @@ Public Module Xls
         End Using
     End Function
 
-    ''' <summary>Sets cells by reference, e.g. Put(wb, "年度", "F7", 1, "G7", 1000).</summary>
+    ''' <summary>Sets cells by reference, e.g. Put(wb, "年度", "F7", 1, "G7", 1000); Nothing deletes the cell's row.</summary>
     Public Sub Put(wb As IWorkbook, sheet As String, ParamArray refsAndValues() As Object)
         Dim sh = If(wb.GetSheet(sheet), wb.CreateSheet(sheet))
         For i = 0 To refsAndValues.Length - 1 Step 2
             Dim ref As New CellReference(CStr(refsAndValues(i)))
             Dim row = If(sh.GetRow(ref.Row), sh.CreateRow(ref.Row))
+            If refsAndValues(i + 1) Is Nothing Then sh.RemoveRow(row) : Continue For
             Dim cell = If(row.GetCell(ref.Col), row.CreateCell(ref.Col))
             Dim v = refsAndValues(i + 1)
             If TypeOf v Is String Then cell.SetCellValue(CStr(v)) Else cell.SetCellValue(CDbl(v))
