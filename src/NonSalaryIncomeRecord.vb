@@ -424,7 +424,7 @@ Public Class NonSalaryIncomeRecord
             hasErr = True
         End If
 
-        Return True
+        Return cRet
     End Function
 
 

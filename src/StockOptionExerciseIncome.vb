@@ -267,7 +267,7 @@ Public Class StockOptionExerciseIncome
             blnf = False
         End If
 
-        Return True
+        Return blnf
     End Function
 
 	''' <summary>
