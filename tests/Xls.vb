@@ -25,9 +25,9 @@ Public Module Xls
         For i = 0 To refsAndValues.Length - 1 Step 2
             Dim ref As New CellReference(CStr(refsAndValues(i)))
             Dim row = If(sh.GetRow(ref.Row), sh.CreateRow(ref.Row))
-            If refsAndValues(i + 1) Is Nothing Then sh.RemoveRow(row) : Continue For
-            Dim cell = If(row.GetCell(ref.Col), row.CreateCell(ref.Col))
             Dim v = refsAndValues(i + 1)
+            If v Is Nothing Then sh.RemoveRow(row) : Continue For
+            Dim cell = If(row.GetCell(ref.Col), row.CreateCell(ref.Col))
             If TypeOf v Is String Then cell.SetCellValue(CStr(v)) Else cell.SetCellValue(CDbl(v))
         Next
     End Sub
