@@ -331,11 +331,10 @@ Public Class IncomeDetailRecord
             Return _GYJX
         End Get
         Set(ByVal value As String)
-            ' Changing this does not recompute taxable income. The new value only takes effect at
-            ' the next income or exempt change.
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
             value = Val(value).ToString("0.00")
             _GYJX = value
+            setYnse()
         End Set
     End Property
     Public Property DeductionStandard() As String
@@ -343,8 +342,7 @@ Public Class IncomeDetailRecord
             Return _KCBZ
         End Get
         Set(ByVal value As String)
-            ' Like SpecialDeduction, this is not recomputed until an income or exempt field
-            ' changes.
+            ' This is not recomputed until an income or exempt field changes.
             If "".Equals(CommonData.chkPosNum(value)) Then Exit Property
             value = Val(value).ToString("0.00")
             _KCBZ = value

@@ -134,6 +134,9 @@ Public Class ManualEntryTests
 
     <Fact>
     Public Sub ChangedAmountsRecomputeTheTax()
+        ' Wage table in its column order: 10000, then 1000 donated: 5500 at 20 % − 555.
+        Dim w As New IncomeDetailRecord With {.PayableSalary = "10000", .SpecialDeduction = "1000"}
+        Assert.Equal({"5500.00", "545.00"}, {w.YNSSDE, w.ActualWithholdingAmount})
         ' 特殊行业: 120000 a year taxed, then lowered to 30000: 2500 a month is under 3500, so nothing is due.
         Dim s As New SpecialIndustryIncome With {.ExpectedIncomeTotal = "120000"}
         s.ExpectedIncomeTotal = "30000"
