@@ -167,11 +167,16 @@ Public Class OtherReturnsTests
     End Sub
 
     ' A return whose sheet cannot be read (here renamed) stops 校验 rather than being left out of the .dat.
-    <Fact>
-    Public Sub UnreadableSheetStopsTheCheck()
-        Dim wb = Xls.Book("SB_GRCBJYB")
-        wb.SetSheetName(wb.GetSheetIndex("承包承租个税"), "Sheet1")
-        Dim imp As New importGRCBJYB With {.filepath = Xls.Save(wb, Xls.TempDir(), "SB_GRCBJYB")}
+    <Theory>
+    <InlineData("承包承租", "承包承租个税")>
+    <InlineData("投资者查账", "投资者个税（查账）")>
+    <InlineData("投资者核定", "投资者个税（核定）")>
+    Public Sub UnreadableSheetStopsTheCheck(name As String, sheet As String)
+        Dim fill = Good(name)
+        Dim wb = Xls.Book(CStr(fill(1)))
+        wb.SetSheetName(wb.GetSheetIndex(sheet), "Sheet1")
+        Dim imp As importFile = fill(0)
+        imp.filepath = Xls.Save(wb, Xls.TempDir(), CStr(fill(1)))
         Assert.ThrowsAny(Of Exception)(Sub() imp.check())
     End Sub
 
